@@ -1,0 +1,51 @@
+Partial Class MainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MainMenu As System.Windows.Forms.MenuStrip
+    Friend WithEvents SeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConnectToToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ViewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ADMListLabel As System.Windows.Forms.Label
+    Friend WithEvents TextAndDataGridGroupPanel As System.Windows.Forms.Panel
+    Friend WithEvents BackgroundPanel As System.Windows.Forms.Panel
+    Friend WithEvents DataGridViewPanel As System.Windows.Forms.Panel
+    Friend WithEvents LogoPanel As System.Windows.Forms.Panel
+    Friend WithEvents LogoPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ComponentName As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents InspectionInterval As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents InspectionOKFor As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ReplacementInterval As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ReplacementOKFor As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ElementPanel As System.Windows.Forms.Panel
+    Friend WithEvents ElementPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents ApplicatorLocatorToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ADMasterIDToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OrderByToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ADMasterCountToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ADTimestampToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ADLastKnownLocationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ADCellNameToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ADDatabasePathToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HistoryReportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReportTitleLabel As System.Windows.Forms.Label
+    Friend WithEvents ConnectionLogToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents OtherReportDataGridView As System.Windows.Forms.DataGridView
+    Friend WithEvents OtherReportMenuStrip As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintPreviewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OtherReportPrintDocument As System.Drawing.Printing.PrintDocument
+    Friend WithEvents ReconectDataSourcesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EngineeringOverviewApplicatorLevelInfoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PurchasingOverviewComponentLevelInfoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HideSettingsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ADMsListPanel As System.Windows.Forms.Panel
+    Friend WithEvents ADMsViewListBox As System.Windows.Forms.ListBox
+    Friend WithEvents CheckForUpdatesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LocationPicturesFolderToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OnlineToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class
