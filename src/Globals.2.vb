@@ -364,6 +364,8 @@ Partial Module Globals
         Dim compressedPath As String = path.Substring(pos + 1)
         Dim decompressedPath As String = compressedPath.Replace("$", "\")
         Dim colonedPath As String
+        ' On a machine whose paths use "/", the name decodes back to that path as it was added.
+        If IO.Path.DirectorySeparatorChar = "/"c Then Return compressedPath.Replace("$", "/")
         ' A name that decodes to a path containing "\\", such as "\\server\share\x.mdb" from
         ' "$$server$share$x.mdb", is returned without a drive colon.
         If Not decompressedPath.Contains("\\") Then

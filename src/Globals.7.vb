@@ -6,20 +6,6 @@ Imports System.ComponentModel
 Partial Module Globals
 
     ''' <summary>
-    ''' Must be set before the report runs, because its Count is read with no Nothing check.
-    ''' </summary>
-    Public SourcePaths As List(Of String)
-    Public InconsistentTimestamp As Boolean
-    Public WrongDBVersion As Boolean
-    Public EngineeringReport As Boolean
-    Public PurchasingReport As Boolean
-
-    '... master mode settings
-    Public PrioritySettingsString As String
-    Private CutOffDaysVal As Long
-    Private CutOffCyclesVal As Long
-
-    ''' <summary>
     ''' Builds the priority report. It checks for data sources, records the active settings,
     ''' harvests the data and rebuilds the grid columns. It fills the rows for the selected report
     ''' types, hides the columns the user did not select, then shows data-integrity warnings. If
@@ -286,10 +272,9 @@ Partial Module Globals
         Public DBVersion As String
         Public TimeStamp As DateTime
         ''' <summary>
-        ''' Declared without a size, so it is Nothing until a reader assigns it. Check it before
-        ''' indexing.
+        ''' Nine slots, 0 to 8, each Nothing until a reader fills it. Check a slot before use.
         ''' </summary>
-        Public component() As Perishable
+        Public component(8) As Perishable
         Public RequalificationMark As Long
         Public RequalificationInterval As Long
         Public RequalificationOKFor As Long

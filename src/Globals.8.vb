@@ -390,10 +390,10 @@ Partial Module Globals
 
         End Class
         ''' <summary>
-        ''' The array has no default size and is Nothing until assigned, so code that indexes it,
-        ''' such as ADMcomparerbyComponentID_B, needs it filled first.
+        ''' Nine slots, 0 to 8, each Nothing until filled, so code that indexes it, such as
+        ''' ADMcomparerbyComponentID_B, needs the slot filled first.
         ''' </summary>
-        Public component_s() As Perishable
+        Public component_s(8) As Perishable
 
         'instances in application v1.0.7
         Public InspectionMark_app As Long

@@ -5,9 +5,9 @@ Partial Module Globals
 
 #Region "Public variables"
 
-    Public SourcePaths As List(Of String)
+    Public SourcePaths As New List(Of String)
 
-    Public SourcePathsOnLocalHD As List(Of String)
+    Public SourcePathsOnLocalHD As New List(Of String)
 
     Public SWexpirytime As Date
     Public Installer_DOB As Date
@@ -75,9 +75,10 @@ Partial Module Globals
                 sourcen = Enumeration.Current
                 Try
                     ' Flattens the full path into one file name in the application folder, for
-                    ' example C:\Data\a.mdb becomes C$Data$a.mdb.
+                    ' example C:\Data\a.mdb becomes C$Data$a.mdb, and /data/a.mdb becomes $data$a.mdb.
                     onlyname = sourcen.Replace(":\", "$")
                     onlyname = onlyname.Replace("\", "$")
+                    onlyname = onlyname.Replace("/", "$")
                     checker = My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\" & onlyname)
                     If checker = True Then
                         ' A stale copy is deleted first because CopyFile without overwrite throws
@@ -112,7 +113,7 @@ Partial Module Globals
         MainForm.ToolStripStatusLabel1.Text = ""
     End Sub
 
-    Private DBCollection As System.Collections.Specialized.StringCollection
+    Private DBCollection As New System.Collections.Specialized.StringCollection
     Public Sub CollectAllUnlinkedDBs(s As String)
         DBCollection.Add(s)
     End Sub
@@ -151,21 +152,21 @@ Partial Module Globals
 #End Region
 
 #Region "ADMlist from Snapshot"
-    Public FactoryADMListFromSnapshot As List(Of SnapshotBody)
+    Public FactoryADMListFromSnapshot As New List(Of SnapshotBody)
 
 #End Region
 
 #Region "ADMlist from Journal"
 
-    Public FactoryJournalData As List(Of JournalBody)
-    Public FactoryADMListFromJournal As List(Of JournalBody)
+    Public FactoryJournalData As New List(Of JournalBody)
+    Public FactoryADMListFromJournal As New List(Of JournalBody)
 
 #End Region
 
 #Region "Connection log data from Journal"
 
     Public ConnectionLogFromJournal As List(Of JournalBody)
-    Public ConnectedLogsForDailyUsage As List(Of JournalBody)
+    Public ConnectedLogsForDailyUsage As New List(Of JournalBody)
 
 #End Region
 
@@ -184,32 +185,32 @@ Partial Module Globals
 
 #Region "Journal script requalification"
 
-    Public RequalificationJournalData As List(Of RequalBody)
-    Public ColumnHeadersJournalList As List(Of RequalBody)
-    Public RequalificationADMListFromJournal As List(Of RequalBody)
+    Public RequalificationJournalData As New List(Of RequalBody)
+    Public ColumnHeadersJournalList As New List(Of RequalBody)
+    Public RequalificationADMListFromJournal As New List(Of RequalBody)
 #End Region
 
 #Region "Selected ADM Requalification"
-    Public SelectedADMRequalHistory As List(Of RequalBody)
+    Public SelectedADMRequalHistory As New List(Of RequalBody)
 #End Region
 
 #Region "Temp ADMlist from Snapshot"
-    Public tempADMListFromSnapshot As List(Of SnapshotBody)
+    Public tempADMListFromSnapshot As New List(Of SnapshotBody)
 
 #End Region
 
 #Region "Temp ADMlist from Journal"
-    Public tempADMListFromJournal As List(Of JournalBody)
+    Public tempADMListFromJournal As New List(Of JournalBody)
 
 #End Region
 
 #Region "Temp List from PRy"
-    Public tempHarvestDataOfBothBody As List(Of PriorityBody)
+    Public tempHarvestDataOfBothBody As New List(Of PriorityBody)
 #End Region
 
 #Region "List of applicators due to : Prioritized , Urgent Prioritized, Overdue etc"
 
-    Public ADMPriorityList As List(Of String)
+    Public ADMPriorityList As New List(Of String)
 
     Private CutOffDaysVal As Long
 
@@ -239,6 +240,7 @@ Partial Module Globals
 
     Public RequalificationReport As Boolean
     Public RequalificationJournalClicked As Boolean
+    Public Event RaiseWarnings(ByVal WarningLevel As Integer)
 #End Region
 
 End Module

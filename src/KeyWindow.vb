@@ -47,6 +47,7 @@ Public Class KeyWindow
         Globals.SoftwareVersion = "Pro"
         Globals.EnableHistAndPrioRep = True
         Globals.MaxDBConnectionLimit = 999
+        Globals.EnablePurchasingRep = True
         MainForm.UpgradeToFullVersionToolStripMenuItem.Visible = False
         MainForm.HistoryReportToolStripMenuItem.Enabled = True
         MainForm.ConnectionLogToolStripMenuItem.Enabled = True

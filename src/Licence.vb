@@ -46,7 +46,7 @@ Module Licence
                 Else
                     If MsgBox("Invalid Unlock Key. Please click on 'OK' button and re-type the Unlock Key you've been given for this software package.", MsgBoxStyle.OkCancel, "Invalid Unlock Key") = vbOK Then
                         KeyWindow.ShowDialog()
-                        Return KeyWindow.LicencedValidationFlag
+                        Return KeyWindow.LicensedValidationFlag
                     Else
                         Return False
                     End If
@@ -55,7 +55,7 @@ Module Licence
         Else
             If MsgBox("Please provide the Unlock Key if applicable or contact Contoso Ltd to obtain the licence.", MsgBoxStyle.OkOnly, "Licence required") = vbOK Then
                 KeyWindow.ShowDialog()
-                Return KeyWindow.LicencedValidationFlag
+                Return KeyWindow.LicensedValidationFlag
             Else
                 Return False
             End If
