@@ -172,7 +172,7 @@ Partial Module Globals
 
 #Region "Selected ADM History"
 
-    Public SelectedADMHistory As List(Of JournalBody)
+    Public SelectedADMHistory As New List(Of JournalBody)
 
 #End Region
 

@@ -158,6 +158,7 @@ Partial Public Class MainForm
         HarvestDataFromAllSources_Snapshot(SelectedOption, New ReportType)
         ADMsViewListBox.DataSource = Nothing
         ADMsViewListBox.DataSource = FactoryADMListFromSnapshot
+        If ADMsViewListBox.Items.Count > 0 Then ADMsViewListBox.SelectedIndex = 0
         ClickEventsDisabled = False
         MouseClickANDSelectedIndexChangedSub()
     End Sub
@@ -338,6 +339,9 @@ Partial Public Class MainForm
     Private Sub DisplayJournalData()
         If ADMsViewListBox.SelectedIndex < 0 Or ADMsViewListBox.SelectedIndex >= FactoryADMListFromJournal.Count Then Exit Sub
         Dim ADM As JournalBody = FactoryADMListFromJournal(ADMsViewListBox.SelectedIndex)
+        For Each Box As TextBox In ADMDetailsGroupBox.Controls.OfType(Of TextBox).Concat(OperatorDetailsGroupBox.Controls.OfType(Of TextBox))
+            Box.Text = ""
+        Next
         MasterIDTextBox.Text = ADM.MasterID
         ReportCellNameTextBox.Text = ADM.CellName
         SelectedADMHistory.Clear()
