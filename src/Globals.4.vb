@@ -19,6 +19,7 @@ Partial Module Globals
         ADMPriorityList.Clear()
         Dim CurrentADMUsageList As New List(Of Globals.PriorityBody)
         tempHarvestDataOfBothBody.Clear()
+        tempADMListFromJournal.Clear()
         CurrentADMUsageList.Clear()
 
         'Fill tempADMListFromJournal with the Journal Data records inside the cut off days

@@ -28,6 +28,7 @@ Partial Module Globals
       ADMPriorityList.Clear()
 
       tempHarvestDataOfBothBody.Clear()
+      tempADMListFromJournal.Clear()
       TmpADMPriorityList.Clear()
       For Each item As JournalBody In FJD
 

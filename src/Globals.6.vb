@@ -58,7 +58,7 @@ Partial Module Globals
 
         Dim i As Integer
         For i = 0 To TempList.Count - 1
-            PriorityReportViewer.PriorityReportDataGridView.Rows.Add(TempList(i).ComponentName, TempList(i).UsageInstances, ReplacedComponentCalculation(HarvestDataFromAllSources_Journal(), TempList(i).ComponentName), 0, 0, 0, 0, 0, 0, 0, TempList(i).DailyUsageRate, TempList(i).Mean, TempList(i).HarmMean, TempList(i).Median, TempList(i).Min, TempList(i).Max, TempList(i).WMA, TempList(i).EMA, 0, 0, 0, 0, 0, 0, 0)
+            PriorityReportViewer.PriorityReportDataGridView.Rows.Add(TempList(i).ComponentName, 0, 0, 0, 0, 0, 0, 0, TempList(i).DailyUsageRate, TempList(i).Mean, TempList(i).HarmMean, TempList(i).Median, TempList(i).Min, TempList(i).Max, TempList(i).WMA, TempList(i).EMA, 0, 0, 0, 0, 0, 0, 0, TempList(i).UsageInstances, ReplacedComponentCalculation(HarvestDataFromAllSources_Journal(), TempList(i).ComponentName))
             ' temp is the index of the row just added, and ColourTheLine sets its colour.
             PriorityReportViewer.PriorityReportDataGridView.Rows(temp).DefaultCellStyle.BackColor = ColourTheLine(temp)
             PriorityReportViewer.PriorityReportDataGridView.Rows(temp).DefaultCellStyle.ForeColor = Color.Black
@@ -268,12 +268,13 @@ Partial Module Globals
                                 End If
 
                                 ' An odd count n takes index (n - 1) / 2, and an even count
-                                ' averages indices n/2 - 1 and n/2. The list is in time order, as
-                                ' the rates were added.
+                                ' averages indices n/2 - 1 and n/2, of a sorted copy of the rates:
+                                ' DailyUsageRateTemp stays in time order for WMA and EMA.
+                                Dim SortedRates As New List(Of Long)(DailyUsageRateTemp) : SortedRates.Sort()
                                 If (DailyCount Mod 2 > 0) Then
-                                    DataOfBothBody(ComponentPosition).Median = DailyUsageRateTemp(Math.Round((DailyCount / 2) - 0.5))
+                                    DataOfBothBody(ComponentPosition).Median = SortedRates(Math.Round((DailyCount / 2) - 0.5))
                                 Else
-                                    DataOfBothBody(ComponentPosition).Median = Math.Round((DailyUsageRateTemp(Math.Round((DailyCount / 2) - 1)) + DailyUsageRateTemp(Math.Round(DailyCount / 2))) / 2)
+                                    DataOfBothBody(ComponentPosition).Median = Math.Round((SortedRates(Math.Round((DailyCount / 2) - 1)) + SortedRates(Math.Round(DailyCount / 2))) / 2)
                                 End If
                                 If (DataOfBothBody(ComponentPosition).Median < 1) Then
                                     DataOfBothBody(ComponentPosition).Median = Long.MinValue
@@ -288,9 +289,9 @@ Partial Module Globals
                                 Next
 
                                 For u2 As Long = 1 To m
-                                    ' This divisor sums m - u, which is 2 + 1 + 0 = 3 for m = 3
-                                    ' and 0 for a single rate, so one rate gives Long.MinValue.
-                                    WMA_2 = WMA_2 + (m - u2)
+                                    ' This divisor sums the weights u, which is 1 + 2 + 3 = 6 for
+                                    ' m = 3, so a single rate gives that rate.
+                                    WMA_2 = WMA_2 + u2
                                 Next
 
                                 If WMA_2 > 0 Then

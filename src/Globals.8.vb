@@ -398,17 +398,17 @@ Partial Module Globals
         'instances in application v1.0.7
         Public InspectionMark_app As Long
         Public InspectionInterval_app As Long
-        Public InspectionOKFor_app As Long
+        Public InspectionOKFor_app As Long = Long.MaxValue
         Public InspeOKForDays As Long
 
         Public ReplacementMark_app As Long
         Public ReplacementInterval_app As Long
-        Public ReplacementOKFor_app As Long
+        Public ReplacementOKFor_app As Long = Long.MaxValue
         Public ReplOKForDays As Long
 
         Public RequalificationCyclesMark_app As Long
         Public RequalificationCyclesInterval_app As Long
-        Public RequalificationCyclesOKFor_app As Long
+        Public RequalificationCyclesOKFor_app As Long = Long.MaxValue
         Public RequalCyclesBasedOKForDays As Long
 
         Public RTS_Interval As Long

@@ -308,7 +308,12 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub OnlineHelpToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OnlineToolStripMenuItem.Click
-        System.Diagnostics.Process.Start("http://www.tooling-vendor.example/enquiry.html")
+        ' Mono's shell execute no longer hands a URL to xdg-open, so there it is called by name.
+        If IO.Path.DirectorySeparatorChar = "/"c Then
+            System.Diagnostics.Process.Start("xdg-open", "http://www.tooling-vendor.example/enquiry.html")
+        Else
+            System.Diagnostics.Process.Start("http://www.tooling-vendor.example/enquiry.html")
+        End If
     End Sub
 
 End Class

@@ -433,8 +433,8 @@ Partial Public Class MainForm
         End If
         For Item As Integer = 0 To OtherLanguages.Length - 1
             Dim Field As Integer = StartingIndexForTranslationfileSearch + Item
-            OtherLanguages(Item).Visible = Field < languagearray.Count AndAlso languagearray(Field).Trim <> ""
-            If OtherLanguages(Item).Visible Then OtherLanguages(Item).Text = languagearray(Field)
+            OtherLanguages(Item).Available = Field < languagearray.Count AndAlso languagearray(Field).Trim <> ""
+            If OtherLanguages(Item).Available Then OtherLanguages(Item).Text = languagearray(Field)
         Next
     End Sub
 
@@ -471,8 +471,8 @@ Partial Public Class MainForm
     End Sub
 
     ''' <summary>
-    ''' Gives the text of the row that holds s in any language, in the chosen language; s itself
-    ''' where no row holds it or that field is empty.
+    ''' Gives the text of the row that holds s in any language, in the chosen language: in English
+    ''' where that field is empty, and s itself where no row holds it.
     ''' </summary>
     Public Function TranslateInfoText(ByVal s As String) As String
         If WholeTranslationFile Is Nothing Or s = "" Then Return s
@@ -481,7 +481,7 @@ Partial Public Class MainForm
             For Field As Integer = 1 To Fields.Length - 1
                 If Fields(Field) = s Then
                     If My.Settings.LanguageIndex < Fields.Length AndAlso Fields(My.Settings.LanguageIndex) <> "" Then Return Fields(My.Settings.LanguageIndex)
-                    Return s
+                    Return Fields(1)
                 End If
             Next
         Next
