@@ -1,0 +1,47 @@
+Imports System.Collections.Specialized
+Imports FactoryToolingOverview
+
+''' <summary>The program's default instances and settings, as its own code reaches them.</summary>
+Friend Module Program
+    Function Window() As MainForm
+        Return Global.FactoryToolingOverview.My.MyProject.Forms.MainForm
+    End Function
+
+    Function Dialogs() As Global.FactoryToolingOverview.My.MyProject.MyForms
+        Return Global.FactoryToolingOverview.My.MyProject.Forms
+    End Function
+
+    Function Settings() As Global.FactoryToolingOverview.My.MySettings
+        Return Global.FactoryToolingOverview.My.MySettings.Default
+    End Function
+
+    ''' <summary>Saves what a start reads: the data sources, the location pictures folder, English.</summary>
+    Sub SaveSettings(ByVal pictures As String, ByVal ParamArray sources() As String)
+        Settings.DataPaths = New StringCollection
+        Settings.DataPaths.AddRange(sources)
+        Settings.LocationVisualizationPath = pictures
+        Settings.TranslationFilePath = ""
+        Settings.LanguageIndex = 1
+        Settings.Save()
+    End Sub
+
+    ''' <summary>
+    ''' On the UI thread: starts the main window (its Load) on the saved sources, runs body, closes it.
+    ''' </summary>
+    Sub WithMainWindow(ByVal pictures As String, ByVal sources() As AdmDatabase, ByVal body As Action(Of MainForm))
+        Ui.Run(Sub()
+                   SaveSettings(pictures, sources.Select(Function(s) s.Path).ToArray())
+                   Dim w = Window()
+                   Try
+                       Assert.Empty(MessageBoxes(AddressOf w.Show))
+                       body(w)
+                   Finally
+                       w.Close()
+                   End Try
+               End Sub)
+    End Sub
+
+    Function Listed(ByVal w As MainForm) As String()
+        Return w.ADMsViewListBox.Items.Cast(Of Object).Select(Function(i) i.ToString()).ToArray()
+    End Function
+End Module
