@@ -41,7 +41,7 @@ Public Class KeyWindow
             Exit Sub
         End If
         'Close upgrade form
-        Me.Hide()
+        Me.Close()
     End Sub
     Public Sub EnableProFeatures()
         Globals.SoftwareVersion = "Pro"
@@ -61,6 +61,6 @@ Public Class KeyWindow
     End Sub
     Private Sub ExitButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitButton.Click
         LicensedValidationFlag = False
-        Me.Hide()
+        Me.Close()
     End Sub
 End Class
