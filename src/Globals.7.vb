@@ -29,8 +29,8 @@ Partial Module Globals
         ' "30H, 500CC, 14CD, " followed by the LastMasterIDChange value and "IDC".
         PrioritySettingsString = ""
         PrioritySettingsString = ServiceReportSettings.HighlightDataOlderThanDays & "H, "
-        PrioritySettingsString = PrioritySettingsString & CutOffCyclesVal & "CC, "
-        PrioritySettingsString = PrioritySettingsString & CutOffDaysVal & "CD, "
+        PrioritySettingsString = PrioritySettingsString & ServiceReportSettings.NoDR.CalculationRate.IgnoreUsesBelow & "CC, "
+        PrioritySettingsString = PrioritySettingsString & ServiceReportSettings.NoDR.CalculationRate.IgnoreDataOlderThan & "CD, "
         PrioritySettingsString = PrioritySettingsString & ServiceReportSettings.NoDR.CalculationRate.LastMasterIDChange & "IDC"
 
         ' The snapshot harvest runs before the grid is cleared, so the old rows stay visible while

@@ -312,7 +312,7 @@ Partial Public Class MainForm
             Dim Shown As CheckBox() = {HistoryReportSettings.HRDCheckBox, HistoryReportSettings.HCCheckBox, HistoryReportSettings.HCRCheckBox, HistoryReportSettings.HMIDCheckBox, HistoryReportSettings.HSIDCheckBox, HistoryReportSettings.HONCheckBox, HistoryReportSettings.HCIDCheckBox, HistoryReportSettings.HFCheckBox, HistoryReportSettings.HCHFCheckBox, HistoryReportSettings.HCHTCheckBox, HistoryReportSettings.HRCheckBox, HistoryReportSettings.HCNCheckBox, HistoryReportSettings.HDBPCheckBox, HistoryReportSettings.HDBVCheckBox}
             Dim Fields As String() = {"TimeStamp", "Count", "CycleRemaining", "MasterID", "SIDstring", "OperatorsName", "ComponentID", "Field", "ChangedFrom", "ChangedTo", "Reason", "CellName", "DBLink", "DBVersion"}
             For ColumnLoop As Integer = 0 To Fields.Length - 1
-                If Shown(ColumnLoop).Checked Then OtherReportDataGridView.Columns.Add(Fields(ColumnLoop), Shown(ColumnLoop).Text)
+                If Shown(ColumnLoop).Checked Then OtherReportDataGridView.Columns.Add(New DataGridViewTextBoxColumn With {.Name = Shown(ColumnLoop).Text, .HeaderText = Shown(ColumnLoop).Text, .DataPropertyName = Fields(ColumnLoop)})
             Next
             Dim IncludedRows As New List(Of JournalBody)
             For Each Row As JournalBody In HarvestDataFromAllSources_Journal()
@@ -355,7 +355,7 @@ Partial Public Class MainForm
         For j As Integer = 0 To SelectedADMHistory.Count - 1
             Dim Values As New List(Of Object)
             For Each Column As DataGridViewColumn In OtherReportDataGridView.Columns
-                Values.Add(CallByName(SelectedADMHistory(j), Column.Name, CallType.Get))
+                Values.Add(CallByName(SelectedADMHistory(j), Column.DataPropertyName, CallType.Get))
             Next
             OtherReportDataGridView.Rows.Add(Values.ToArray)
             OtherReportDataGridView.Rows(j).DefaultCellStyle.BackColor = ColourTheLine(j)
