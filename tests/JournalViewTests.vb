@@ -131,6 +131,13 @@ Public Class JournalViewTests
                    Assert.Equal({"CONNECTED", "CONNECTED"}, Column(grid, "Field"))
                    Assert.Equal("CL", HistoryReportTypeString)
                    Assert.False(Dialogs().HistoryReportSettings.IncludeGroupBox.Enabled)
+                   ' Hide Settings hides and shows View Settings, its text naming the next action.
+                   w.HideSettingsToolStripMenuItem.PerformClick()
+                   Assert.False(Dialogs().HistoryReportSettings.Visible)
+                   Assert.Equal("Show Settings", w.HideSettingsToolStripMenuItem.Text)
+                   w.HideSettingsToolStripMenuItem.PerformClick()
+                   Assert.True(Dialogs().HistoryReportSettings.Visible)
+                   Assert.Equal("Hide Settings", w.HideSettingsToolStripMenuItem.Text)
                End Sub)
     End Sub
 

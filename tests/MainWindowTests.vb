@@ -86,6 +86,18 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Sub ReconnectReloadsTheSourceAndItsNewTools()
+        Dim db = New AdmDatabase("reconnect.data", "Cell R", "6").Tool("S-1", "M-1", "Line 1", 1)
+        WithMainWindow("", {db}, Sub(w)
+                                     db.Tool("S-2", "M-2", "Line 2", 2)
+                                     ' The copy of the first load is replaced, not refused.
+                                     Assert.Empty(MessageBoxes(AddressOf w.ReconectDataSourcesToolStripMenuItem.PerformClick))
+                                     Assert.Equal({"M-1", "M-2"}, Listed(w))
+                                     Assert.Equal({db.Path}, Settings.DataPaths.Cast(Of String))
+                                 End Sub)
+    End Sub
+
+    <Fact>
     Sub LocationPictureOfThePickedAdm()
         Dim pictures = Path.Combine(AdmDatabase.Folder, "pictures")
         Directory.CreateDirectory(pictures)
