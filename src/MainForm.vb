@@ -85,17 +85,17 @@ Partial Public Class MainForm
     Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The request code comes from the volume serial number of drive C:. Where it cannot be
         ' read the check fails, and the program runs as Lite.
+        Dim Licensed As Boolean
         Try
-            If License.LicensedValidationCheck() Then
-                KeyWindow.EnableProFeatures()
-            Else
-                SoftwareVersion = "Lite"
-                MaxDBConnectionLimit = 5
-            End If
+            Licensed = License.LicensedValidationCheck()
         Catch ex As Exception
+        End Try
+        If Licensed Then
+            KeyWindow.EnableProFeatures()
+        Else
             SoftwareVersion = "Lite"
             MaxDBConnectionLimit = 5
-        End Try
+        End If
         ProdVersion = My.Application.Info.Version.ToString
         Installer_DOB = IO.File.GetLastWriteTime(Application.ExecutablePath).Date
         LocationVisualizationPath = My.Settings.LocationVisualizationPath
@@ -235,22 +235,11 @@ Partial Public Class MainForm
         ' The connection log holds only CONNECTED rows, whatever the Include boxes say.
         HistoryReportSettings.IncludeGroupBox.Enabled = ServiceHistoryReport
 
-        If ServiceHistoryReport Then
-            ReportTitleLabel.Text = TranslateInfoText("Service history")
-            HistoryReportTypeString = ""
-            If HistoryReportSettings.ServicingEventsCheckBox.Checked Then HistoryReportTypeString = "S"
-            If HistoryReportSettings.ConfigurationEventsCheckBox.Checked Then HistoryReportTypeString = HistoryReportTypeString & "C"
-            If HistoryReportSettings.OtherEventsCheckBox.Checked Then HistoryReportTypeString = HistoryReportTypeString & "O"
-        Else
-            ReportTitleLabel.Text = TranslateInfoText("Connection log")
-            HistoryReportTypeString = "CL"
-        End If
+        ReportTitleLabel.Text = TranslateInfoText(If(ServiceHistoryReport, "Service history", "Connection log"))
 
-        ClickEventsDisabled = True
-        Cursor.Current = Cursors.WaitCursor
-        GetAllDataFromEditsJournal()
-        Cursor.Current = Cursors.Default
-        ClickEventsDisabled = False
+        ' View Settings' Update builds the view and its settings code from the Include boxes.
+        HistoryReportSettings.GenerateReportButton.PerformClick()
+        If ConnectionLogReport Then HistoryReportTypeString = "CL"
         LogoPictureBox.Image = LogoPictureBox.InitialImage
         PictureSourceLabel.Text = ""
     End Sub

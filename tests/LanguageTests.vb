@@ -25,21 +25,12 @@ Public Class LanguageTests
     ''' no file are saved again at the end.
     ''' </summary>
     Private Shared Sub WithLanguage(ByVal file As String, ByVal index As Integer, ByVal body As Action(Of MainForm))
-        Ui.Run(Sub()
-                   SaveSettings("")
-                   Settings.TranslationFilePath = file
-                   Settings.LanguageIndex = index
-                   Settings.Save()
-                   Dim w = Window()
-                   Try
-                       Assert.Empty(MessageBoxes(AddressOf w.Show))
-                       body(w)
-                   Finally
-                       w.Close()
-                       Settings.LanguageName = "EnglishLanguageToolStripMenuItem"
-                       SaveSettings("")
-                   End Try
-               End Sub)
+        Try
+            WithMainWindow("", {}, body, file, index)
+        Finally
+            Settings.LanguageName = "EnglishLanguageToolStripMenuItem"
+            SaveSettings("")
+        End Try
     End Sub
 
     Private Shared Function Texts(ByVal w As MainForm) As String()

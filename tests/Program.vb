@@ -17,20 +17,26 @@ Friend Module Program
 
     ''' <summary>Saves what a start reads: the data sources, the location pictures folder, English.</summary>
     Sub SaveSettings(ByVal pictures As String, ByVal ParamArray sources() As String)
+        SaveSettings(pictures, sources, "", 1)
+    End Sub
+
+    ''' <summary>Saves what a start reads, with a translation file and the language of its field index.</summary>
+    Sub SaveSettings(ByVal pictures As String, ByVal sources() As String, ByVal translationFile As String, ByVal languageIndex As Integer)
         Settings.DataPaths = New StringCollection
         Settings.DataPaths.AddRange(sources)
         Settings.LocationVisualizationPath = pictures
-        Settings.TranslationFilePath = ""
-        Settings.LanguageIndex = 1
+        Settings.TranslationFilePath = translationFile
+        Settings.LanguageIndex = languageIndex
         Settings.Save()
     End Sub
 
     ''' <summary>
     ''' On the UI thread: starts the main window (its Load) on the saved sources, runs body, closes it.
     ''' </summary>
-    Sub WithMainWindow(ByVal pictures As String, ByVal sources() As AdmDatabase, ByVal body As Action(Of MainForm))
+    Sub WithMainWindow(ByVal pictures As String, ByVal sources() As AdmDatabase, ByVal body As Action(Of MainForm),
+                       Optional ByVal translationFile As String = "", Optional ByVal languageIndex As Integer = 1)
         Ui.Run(Sub()
-                   SaveSettings(pictures, sources.Select(Function(s) s.Path).ToArray())
+                   SaveSettings(pictures, sources.Select(Function(s) s.Path).ToArray(), translationFile, languageIndex)
                    Dim w = Window()
                    Try
                        Assert.Empty(MessageBoxes(AddressOf w.Show))
