@@ -55,6 +55,7 @@ Public Class DataSourceDialog
             DataSourcesListBox.BeginUpdate()
             DataSourcesListBox.DataSource = Nothing
             SourcePaths.Remove(removeItem)
+            CType(DataSourcesListBox.BindingContext(SourcePaths), CurrencyManager).Refresh()
             DataSourcesListBox.DataSource = SourcePaths
             DataSourcesListBox.EndUpdate()
             RemoveBtn.Enabled = False

@@ -259,7 +259,7 @@ Partial Public Class MainForm
                 PictureSourceLabel.Text = "Picture source: " & LocationVisualizationPath
             Else
                 Dim NoImgPath As String
-                NoImgPath = My.Application.Info.DirectoryPath & "\default_location.jpg"
+                NoImgPath = My.Application.Info.DirectoryPath & IO.Path.DirectorySeparatorChar & "default_location.jpg"
                 Dim theFiletoExists As Boolean
                 theFiletoExists = My.Computer.FileSystem.FileExists(NoImgPath)
                 If theFiletoExists = True Then
@@ -291,7 +291,7 @@ Partial Public Class MainForm
         If Response = Windows.Forms.DialogResult.OK Then
 
             Dim NameOfTheFolder = LocationVisualizationFolderBrowserDialog.SelectedPath
-            LocationVisualizationPath = NameOfTheFolder + "\"
+            LocationVisualizationPath = NameOfTheFolder + IO.Path.DirectorySeparatorChar
             My.Settings.LocationVisualizationPath = LocationVisualizationPath
             My.Settings.Save()
 

@@ -1009,6 +1009,7 @@ Partial Class MainForm
         Me.LogoPictureBox.Size = New System.Drawing.Size(152, 149)
         Me.LogoPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
         Me.LogoPictureBox.TabIndex = 0
+        Me.LogoPictureBox.WaitOnLoad = True
         Me.LogoPictureBox.TabStop = False
         '
         'PictureSourceLabel

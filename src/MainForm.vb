@@ -99,7 +99,7 @@ Partial Public Class MainForm
         ProdVersion = My.Application.Info.Version.ToString
         Installer_DOB = IO.File.GetLastWriteTime(Application.ExecutablePath).Date
         LocationVisualizationPath = My.Settings.LocationVisualizationPath
-        logodropfile = My.Application.Info.DirectoryPath & "\logo.jpg"
+        logodropfile = My.Application.Info.DirectoryPath & IO.Path.DirectorySeparatorChar & "logo.jpg"
         LoadTranslationFile(My.Settings.TranslationFilePath)
         ChooseLanguage(My.Settings.LanguageIndex)
         LoadSourcePaths()
@@ -115,7 +115,12 @@ Partial Public Class MainForm
 #Region "Data sources and the applicator locator"
 
     Private Sub ConnectToToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConnectToToolStripMenuItem.Click
-        DataSourceDialog.ShowDialog()
+        ' The dialog edits SourcePaths in place, so Cancel puts back the sources as they were saved.
+        Dim SavedSourcePaths As New List(Of String)(SourcePaths)
+        If DataSourceDialog.ShowDialog() <> DialogResult.OK Then
+            SourcePaths.Clear()
+            SourcePaths.AddRange(SavedSourcePaths)
+        End If
     End Sub
 
     Private Sub ReconectDataSourcesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReconectDataSourcesToolStripMenuItem.Click
@@ -157,6 +162,9 @@ Partial Public Class MainForm
         ClickEventsDisabled = True
         HarvestDataFromAllSources_Snapshot(SelectedOption, New ReportType)
         ADMsViewListBox.DataSource = Nothing
+        ' A List cannot tell its cached CurrencyManager that it was filled again: Refresh brings the
+        ' manager's position back inside the list, which Mono re-applies when the list is bound again.
+        CType(ADMsViewListBox.BindingContext(FactoryADMListFromSnapshot), CurrencyManager).Refresh()
         ADMsViewListBox.DataSource = FactoryADMListFromSnapshot
         If ADMsViewListBox.Items.Count > 0 Then ADMsViewListBox.SelectedIndex = 0
         ClickEventsDisabled = False
@@ -296,6 +304,7 @@ Partial Public Class MainForm
             Next
             HarvestDataFromRequalJournal()
             RequalificationLogOrdering(RequalificationJournalData, IgnoreDataOlderThanValue, HighlightDataOlderThanValue)
+            CType(ADMsViewListBox.BindingContext(RequalificationADMListFromJournal), CurrencyManager).Refresh()
             ADMsViewListBox.DataSource = RequalificationADMListFromJournal
         Else
             Dim Shown As CheckBox() = {HistoryReportSettings.HRDCheckBox, HistoryReportSettings.HCCheckBox, HistoryReportSettings.HCRCheckBox, HistoryReportSettings.HMIDCheckBox, HistoryReportSettings.HSIDCheckBox, HistoryReportSettings.HONCheckBox, HistoryReportSettings.HCIDCheckBox, HistoryReportSettings.HFCheckBox, HistoryReportSettings.HCHFCheckBox, HistoryReportSettings.HCHTCheckBox, HistoryReportSettings.HRCheckBox, HistoryReportSettings.HCNCheckBox, HistoryReportSettings.HDBPCheckBox, HistoryReportSettings.HDBVCheckBox}
@@ -308,6 +317,7 @@ Partial Public Class MainForm
                 If JournalRowIncluded(Row) Then IncludedRows.Add(Row)
             Next
             HistoryAndConnectionLogOrdering(IncludedRows, IgnoreDataOlderThanValue, HighlightDataOlderThanValue)
+            CType(ADMsViewListBox.BindingContext(FactoryADMListFromJournal), CurrencyManager).Refresh()
             ADMsViewListBox.DataSource = FactoryADMListFromJournal
         End If
         ShowSelectedADM()

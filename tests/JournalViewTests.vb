@@ -42,23 +42,6 @@ Public Class JournalViewTests
         Return grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(name).Value)).ToArray()
     End Function
 
-    ''' <summary>Calls action while a timer hands the first window of type typeName that it opens to answer; whether one opened.</summary>
-    Private Shared Function Answering(ByVal typeName As String, ByVal answer As Action(Of Form), ByVal action As Action) As Boolean
-        Dim answered = False
-        Using timer As New System.Windows.Forms.Timer With {.Interval = 100}
-            AddHandler timer.Tick, Sub()
-                                       Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o.GetType().Name = typeName AndAlso o.Visible)
-                                       If f Is Nothing Then Exit Sub
-                                       timer.Stop()
-                                       answered = True
-                                       answer(f)
-                                   End Sub
-            timer.Start()
-            action()
-        End Using
-        Return answered
-    End Function
-
     <Fact>
     Sub ServiceHistoryOfThePickedAdmNewestFirstWithoutUntickedColumns()
         Dim a = New AdmDatabase("history-a.data", "Cell A", "6")
@@ -101,6 +84,21 @@ Public Class JournalViewTests
                    settings.GenerateReportButton.PerformClick()
                    Assert.Equal({"configured"}, Column(grid, "Reason"))
                    Assert.Equal("C", HistoryReportTypeString)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub UpdateThatDropsThePickedAdmShowsTheFirst()
+        Dim db = Edit(Edit(New AdmDatabase("shrink.data", "Cell K", "6"), 2, "S-1", "M-1", "Anvil", True, "serviced"),
+                      1, "S-2", "M-2", "CONNECTED", False, "connected")
+        InView(Function(w) w.HistoryReportToolStripMenuItem, {db},
+               Sub(w, grid)
+                   w.ADMsViewListBox.SelectedIndex = 1
+                   Assert.Equal({"connected"}, Column(grid, "Reason"))
+                   Dialogs().HistoryReportSettings.OtherEventsCheckBox.Checked = False
+                   Dialogs().HistoryReportSettings.GenerateReportButton.PerformClick()
+                   Assert.Equal({"M-1"}, Listed(w))
+                   Assert.Equal({"serviced"}, Column(grid, "Reason"))
                End Sub)
     End Sub
 

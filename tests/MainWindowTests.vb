@@ -46,6 +46,40 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Sub RemovingTheLastSourceThenCancelKeepsTheSavedSources()
+        Dim a = New AdmDatabase("cancel-a.data", "Cell A", "6").Tool("S-1", "M-1", "Line 1", 1)
+        Dim b = New AdmDatabase("cancel-b.data", "Cell B", "6").Tool("S-2", "M-2", "Line 2", 2)
+        WithMainWindow("", {a, b}, Sub(w)
+                                       Dim shown As String() = Nothing
+                                       Assert.True(Answering("DataSourceDialog", Sub(dialog)
+                                                                                   Dim d = CType(dialog, DataSourceDialog)
+                                                                                   d.DataSourcesListBox.SelectedIndex = 1
+                                                                                   Click(d.DataSourcesListBox)
+                                                                                   d.RemoveBtn.PerformClick()
+                                                                                   shown = d.DataSourcesListBox.Items.Cast(Of String).ToArray()
+                                                                                   d.Cancel_Button.PerformClick()
+                                                                               End Sub, AddressOf w.ConnectToToolStripMenuItem.PerformClick))
+                                       Assert.Equal({a.Path}, shown)
+                                       Assert.Equal({a.Path, b.Path}, SourcePaths)
+                                       Assert.Equal({a.Path, b.Path}, Settings.DataPaths.Cast(Of String))
+                                   End Sub)
+    End Sub
+
+    <Fact>
+    Sub ReconnectWithoutTheSourceOfThePickedAdmShowsTheFirst()
+        Dim a = New AdmDatabase("gone-a.data", "Cell A", "6").Tool("S-1", "M-1", "Line 1", 1).Tool("S-2", "M-2", "Line 2", 2)
+        Dim b = New AdmDatabase("gone-b.data", "Cell B", "6").Tool("S-3", "M-3", "Line 3", 3)
+        WithMainWindow("", {a, b}, Sub(w)
+                                       w.ADMsViewListBox.SelectedIndex = 2
+                                       File.Delete(b.Path)
+                                       Assert.Single(MessageBoxes(AddressOf w.ReconectDataSourcesToolStripMenuItem.PerformClick))
+                                       Assert.Equal({"M-1", "M-2"}, Listed(w))
+                                       Assert.Equal(0, w.ADMsViewListBox.SelectedIndex)
+                                       Assert.Equal("M-1", w.MasterIDTextBox.Text)
+                                   End Sub)
+    End Sub
+
+    <Fact>
     Sub PickingAnAdmShowsItsDetailsAndComponents()
         Dim db = New AdmDatabase("locator.data", "Cell L", "6") _
             .Tool("S-1", "M-1", "Line 1", 100) _
@@ -105,10 +139,13 @@ Public Class MainWindowTests
             picture.Save(Path.Combine(pictures, "Line 7.jpg"), Imaging.ImageFormat.Jpeg)
         End Using
         Dim db = New AdmDatabase("pictures.data", "Cell P", "6").Tool("S-1", "M-1", "Line 3", 1).Tool("S-2", "M-2", "Line 7", 2)
-        WithMainWindow(pictures & "\", {db}, Sub(w)
+        WithMainWindow(pictures & Path.DirectorySeparatorChar, {db}, Sub(w)
+                                                 ' A mouse click raises SelectedIndexChanged and Click, one after the other.
                                                  w.ADMsViewListBox.SelectedIndex = 1
-                                                 Assert.Equal(pictures & "\Line 7.jpg", w.LogoPictureBox.ImageLocation)
-                                                 Assert.Equal("Picture source: " & pictures & "\", w.PictureSourceLabel.Text)
+                                                 Click(w.ADMsViewListBox)
+                                                 Assert.Equal(Path.Combine(pictures, "Line 7.jpg"), w.LogoPictureBox.ImageLocation)
+                                                 Assert.Equal(New Size(8, 8), w.LogoPictureBox.Image.Size)
+                                                 Assert.Equal("Picture source: " & pictures & Path.DirectorySeparatorChar, w.PictureSourceLabel.Text)
                                              End Sub)
     End Sub
 End Class

@@ -92,4 +92,26 @@ Friend Module Ui
         End Using
         Return texts
     End Function
+
+    ''' <summary>Calls action while a timer hands the first window of type typeName that it opens to answer; whether one opened.</summary>
+    Function Answering(ByVal typeName As String, ByVal answer As Action(Of Form), ByVal action As Action) As Boolean
+        Dim answered = False
+        Using timer As New System.Windows.Forms.Timer With {.Interval = 100}
+            AddHandler timer.Tick, Sub()
+                                       Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o.GetType().Name = typeName AndAlso o.Visible)
+                                       If f Is Nothing Then Exit Sub
+                                       timer.Stop()
+                                       answered = True
+                                       answer(f)
+                                   End Sub
+            timer.Start()
+            action()
+        End Using
+        Return answered
+    End Function
+
+    ''' <summary>Raises the Click of control, as a mouse click does after the selection that it makes.</summary>
+    Sub Click(ByVal control As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
+    End Sub
 End Module
