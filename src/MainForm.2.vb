@@ -9,7 +9,7 @@ Partial Public Class MainForm
             mRow = 32 * mPage + 1
         End If
         Dim mintCount As Integer = OtherReportDataGridView.Rows.Count
-        Dim sf As New StringFormat(StringFormatFlags.LineLimit)
+        Dim sf As New StringFormat(StringFormatFlags.LineLimit Or StringFormatFlags.NoClip)
         Dim y As Single = e.MarginBounds.Top
         Dim rect As RectangleF
         Dim dgv As DataGridView = OtherReportDataGridView

@@ -222,7 +222,9 @@ Partial Public Class MainForm
         AdditionalIDTextBox5.Text = ADM.Tag5
         For Each Part As SnapshotBody.Perishable In ADM.component
             If Part IsNot Nothing AndAlso Part.Name.Trim <> "" Then
-                OtherReportDataGridView.Rows.Add(Part.Name, Part.InspectionInterval, Part.InspectionOKFor, Part.ReplacementInterval, Part.ReplacementOKFor)
+                Dim Row As Integer = OtherReportDataGridView.Rows.Add(Part.Name, Part.InspectionInterval, Part.InspectionOKFor, Part.ReplacementInterval, Part.ReplacementOKFor)
+                OtherReportDataGridView.Rows(Row).DefaultCellStyle.BackColor = ColourTheLine(Row)
+                OtherReportDataGridView.Rows(Row).DefaultCellStyle.ForeColor = Color.Black
             End If
         Next
         VisualizateTheLocation(ADM.LastKnownLocation)
@@ -380,6 +382,8 @@ Partial Public Class MainForm
         OtherReportPrintDocument.DefaultPageSettings.Margins.Right = 10
         OtherReportPrintDocument.DefaultPageSettings.Margins.Top = 10
         If PriorityReportViewer.ReportPrintDialog.ShowDialog() = DialogResult.OK Then
+            ' The print preview leaves its own controller on the document.
+            OtherReportPrintDocument.PrintController = New Printing.StandardPrintController
             OtherReportPrintDocument.Print()
         End If
     End Sub

@@ -337,6 +337,8 @@ AllDone:
         If DResult = DialogResult.OK Then
             DResult = ReportPrintDialog.ShowDialog
             If DResult = DialogResult.OK Then
+                ' The print preview leaves its own controller on the document.
+                PriorityReportPrintDocument.PrintController = New Printing.StandardPrintController
                 PriorityReportPrintDocument.Print()
             End If
         End If
@@ -358,7 +360,7 @@ AllDone:
 
         Dim TextWidth As Integer = 0
         Dim DefaultWidth As Integer = 0
-        Dim StringFormat As New StringFormat(StringFormatFlags.LineLimit)
+        Dim StringFormat As New StringFormat(StringFormatFlags.LineLimit Or StringFormatFlags.NoClip)
         Dim Overflow As Boolean
         Dim sngTop As Single = e.MarginBounds.Top
         Dim iTotalWidth As Integer

@@ -94,6 +94,8 @@ Public Class MainWindowTests
                                                    w.ViewForceLimitTextBox.Text, w.CyclesToRequalificationTextBox.Text, w.MainOperatorNameTextBox.Text, w.AdditionalIDTextBox2.Text})
                                      Assert.Equal({"Anvil 5000 4000 50000 47500", "Punch 6000 0 0 0"},
                                                   Grid(w).Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join(" ", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value))))
+                                     ' Printing draws each cell in its row's colour.
+                                     Assert.Equal({Color.Black, Color.Black}, Grid(w).Rows.Cast(Of DataGridViewRow).Select(Function(r) r.DefaultCellStyle.ForeColor))
                                  End Sub)
     End Sub
 
