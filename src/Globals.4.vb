@@ -435,6 +435,9 @@ Partial Module Globals
                 ' A rate of zero or Long.MaxValue cannot turn cycles into days, so all three day
                 ' counts get the Long.MaxValue marker.
                 If CurrentADMUsageList(ADMIndex).AtDailyUsageRate > 0 And CurrentADMUsageList(ADMIndex).AtDailyUsageRate <> Long.MaxValue Then
+                    ' Days Remaining taken from a limit that is the Long.MaxValue marker is no day count
+                    ' either, and is blanked like the day counts below.
+                    If CurrentADMUsageList(ADMIndex).DaysRemaining = Long.MaxValue \ CurrentADMUsageList(ADMIndex).AtDailyUsageRate Then CurrentADMUsageList(ADMIndex).DaysRemaining = Long.MaxValue
                     ' A cycle count of zero or less, or the Long.MaxValue marker, also yields
                     ' Long.MaxValue instead of a division result.
                     If CurrentADMUsageList(ADMIndex).InspectionOKFor_app > 0 And CurrentADMUsageList(ADMIndex).InspectionOKFor_app <> Long.MaxValue Then

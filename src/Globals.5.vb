@@ -593,6 +593,9 @@ Partial Module Globals
                ' Long.MaxValue marker. Otherwise all three are set to Long.MaxValue and later
                ' shown as blank cells.
                If TmpADMPriorityList(Counter1).AtDailyUsageRate > 0 And TmpADMPriorityList(Counter1).AtDailyUsageRate <> Long.MaxValue Then
+                  ' Days Remaining taken from a limit that is the Long.MaxValue marker is no day count
+                  ' either, and is blanked like the day counts below.
+                  If TmpADMPriorityList(Counter1).component_s(componentCounter).DaysRemaining = Long.MaxValue \ TmpADMPriorityList(Counter1).AtDailyUsageRate Then TmpADMPriorityList(Counter1).component_s(componentCounter).DaysRemaining = Long.MaxValue
                   ' A zero, negative or Long.MaxValue cycle count also gives Long.MaxValue days,
                   ' so an exhausted component shows a blank day cell.
                   If TmpADMPriorityList(Counter1).component_s(componentCounter).InspectionOKFor_comp > 0 And TmpADMPriorityList(Counter1).component_s(componentCounter).InspectionOKFor_comp <> Long.MaxValue Then

@@ -108,8 +108,6 @@ Partial Module Globals
         DifferenceCount = 0
         DifferenceTime = 0
 
-        CutOffDaysVal = CLng(PriorityReportSettings.CutOffDaysBox.Text)
-        CutOffCyclesVal = CLng(PriorityReportSettings.CutOffCyclesBox.Text)
         Dim DailyUsageRateTemp As New List(Of Long)
 
         Dim Median As Long = Long.MaxValue

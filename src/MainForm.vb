@@ -411,6 +411,8 @@ Partial Public Class MainForm
         PriorityReportViewer.Show()
         PriorityReportSettings.Show()
         PriorityReportSettings.PreselectRadioButtons()
+        ' The stored choices above are the component level's: the shopping list takes its own again.
+        If PriorityReportSettings.GroupComponentsCheckBox.Checked Then PriorityReportSettings.PreselectRadioButtonsForGroupedComponents()
         PriorityReportSettings.TrigerPriorityReportGenerator()
     End Sub
 

@@ -185,15 +185,18 @@ Public Class PriorityReportSettings
             End If
         End If
         ' Text = Nothing is True for an empty box, because VB compares Nothing as an empty string;
-        ' a box holding only spaces passes. The message only warns, and the report is still built.
+        ' a box holding only spaces passes. After the message the option is unticked, so the report
+        ' is built with each ADM's own thresholds, as the message offers.
         If EarlyWarningCyclesFromUser = True Then
             If UsersEarlyWarningCyclesBox.Text = Nothing Then
                 MsgBox("Please enter a new Early Warning value or unselect this option to use ADM's settings.")
+                CheckBoxEW0.Checked = False
             End If
         End If
         If EarlyWarningDaysFromUser = True Then
             If UsersEarlyWarningDaysBox.Text = Nothing Then
                 MsgBox("Please enter a new Early Warning value or unselect this option to use ADM's settings.")
+                CheckBoxEW1.Checked = False
             End If
         End If
 

@@ -60,6 +60,7 @@ Public Class PriorityReportViewer
     End Sub
 
     Private Sub SaveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripMenuItem.Click
+        PriorityRep = True
         SaveReportToFile()
 
     End Sub
@@ -106,8 +107,8 @@ Public Class PriorityReportViewer
         If Len(ReportOpenDialog.FileName) = 0 Then
             Exit Sub
         End If
-        ' PriorityRep is set on Load and cleared after a save, so a second save in the same
-        ' session builds through MainForm.OtherReportStructure.
+        ' PriorityRep is set by this window's own Save and cleared after each save, so the main
+        ' window's Save builds through MainForm.OtherReportStructure.
         If PriorityRep = True Then
             PriorityReportStructure()
         Else

@@ -149,7 +149,61 @@ Public Class PriorityReportTests
                        Assert.Contains("\b R-1\cell 2000\cell 6\cell 300\cell \b0", rtf)
                        Assert.Contains("\b R-2\cell 9000\cell 45\cell 200\cell \b0", rtf)
                        Assert.Contains("Report settings code: IOc, IOd, 30H, 50CC, 900CD, FalseIDC.", rtf)
+                       ' A second Save writes the report again, not the main window's grid.
+                       AnswerSaveDialog(viewer.ReportSaveDialog, file & "2", AddressOf viewer.SaveToolStripMenuItem.PerformClick)
+                       Assert.Contains("\b R-2\cell 9000\cell 45\cell 200\cell \b0", IO.File.ReadAllText(file & "2"))
                    End Sub)
+    End Sub
+
+    <Fact>
+    Sub EmptyCutOffBoxesTakeTheFallbacks()
+        Prefs()
+        Dim db = Adm(New AdmDatabase("cutoff.data", "Cell U", "6"), "U-1", Daily(50), "ComponentName_1", "Crimper", "InspectionOKFor_1", 1000)
+        WithReport({db}, Function(w) w.EngineeringOverviewApplicatorLevelInfoToolStripMenuItem,
+                   Sub(w, grid)
+                       Dim settings = Dialogs().PriorityReportSettings
+                       settings.CutOffCyclesBox.Text = ""
+                       settings.CutOffDaysBox.Text = ""
+                       Assert.Empty(MessageBoxes(AddressOf settings.Update_Btn.PerformClick))
+                       ' Uses of 50 a day count once the 100 of the box is gone: 1000 cycles last 20 days.
+                       Assert.Equal({"U-1 1000 20 50 Black"}, Rows(grid, "Applicator", "Cycles Remaining", "Days Remaining", "At Daily Usage Rate"))
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Sub GlobalThresholdWithAnEmptyBoxWarnsAndUsesTheAdmsOwn()
+        Prefs()
+        Dim db = Adm(New AdmDatabase("threshold.data", "Cell T", "6"), "T-1", Daily(100), "ComponentName_1", "Crimper", "InspectionOKFor_1", 900, "EarlyWarningCycles", 1000, "EarlyWarningDays", 5)
+        WithReport({db}, Function(w) w.EngineeringOverviewApplicatorLevelInfoToolStripMenuItem,
+                   Sub(w, grid)
+                       Dim settings = Dialogs().PriorityReportSettings
+                       settings.CheckBoxEW0.Checked = True
+                       settings.UsersEarlyWarningCyclesBox.Text = ""
+                       Assert.Equal({"Please enter a new Early Warning value or unselect this option to use ADM's settings."}, MessageBoxes(AddressOf settings.Update_Btn.PerformClick))
+                       Assert.Equal({"T-1 900 Orange"}, Rows(grid, "Applicator", "Cycles Remaining"))  ' 900 <= the ADM's 1000
+                       Assert.False(Program.Settings.SetEarlyWarningCyclesTicked)
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Sub DaysRemainingOfANoneLimitIsBlank()
+        Prefs()
+        Dim db = Adm(New AdmDatabase("nolimit.data", "Cell N", "6"), "N-1", Daily(300), "ComponentName_1", "Crimper", "ReplacementOKFor_1", 5000)
+        WithReport({db}, Function(w) w.EngineeringOverviewApplicatorLevelInfoToolStripMenuItem,
+                   Sub(w, grid)
+                       Assert.Equal({"N-1   300 Black"}, Rows(grid, "Applicator", "Cycles Remaining", "Days Remaining", "At Daily Usage Rate"))
+                       Assert.Empty(MessageBoxes(AddressOf Dialogs().PriorityReportViewer.PurchasingReportViewToolStripMenuItem.PerformClick))
+                       Assert.Equal({"Crimper N-1   300 Black"}, Rows(grid, "Component", "Applicator", "Cycles Remaining", "Days Remaining", "At Daily Usage Rate"))
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Sub ShoppingListPresetListsAComponentDueByDays()
+        Prefs()
+        Settings.CheckBoxDaysRem = False : Settings.Save()  ' as fresh settings have it
+        Dim db = Adm(New AdmDatabase("due.data", "Cell D", "6"), "D-1", Daily(500), "ComponentName_1", "Die", "ReplacementOKFor_1", 1500, "EarlyWarningCycles", 1000, "EarlyWarningDays", 10)
+        WithReport({db}, Function(w) w.ShoppingListToolStripMenuItem,
+                   Sub(w, grid) Assert.Equal({"Die 1 0 Black"}, Rows(grid, "Component", "Number of warnings in range", "Number of components used in the last 12 months")))
     End Sub
 
     ''' <summary>Runs action while a timer answers Mono's save dialog with fileName (Cancel if it stays open).</summary>
