@@ -120,6 +120,7 @@ Partial Public Class MainForm
         If DataSourceDialog.ShowDialog() <> DialogResult.OK Then
             SourcePaths.Clear()
             SourcePaths.AddRange(SavedSourcePaths)
+            CType(DataSourceDialog.DataSourcesListBox.BindingContext(SourcePaths), CurrencyManager).Refresh()
         End If
     End Sub
 

@@ -61,6 +61,7 @@ Public Class MainWindowTests
                                                                                End Sub, AddressOf w.ConnectToToolStripMenuItem.PerformClick))
                                        Assert.Equal({a.Path}, shown)
                                        Assert.Equal({a.Path, b.Path}, SourcePaths)
+                                       Assert.Equal({a.Path, b.Path}, Dialogs().DataSourceDialog.DataSourcesListBox.Items.Cast(Of String))  ' as it opens again
                                        Assert.Equal({a.Path, b.Path}, Settings.DataPaths.Cast(Of String))
                                    End Sub)
     End Sub
