@@ -18,6 +18,7 @@ Public Class DataSourceDialog
         If myFileDlg.ShowDialog(Me) = DialogResult.OK AndAlso MaxDBConnectionLimit > SourcePaths.Count Then
             SourcePaths.Add(myFileDlg.FileName)
         End If
+        myFileDlg.Dispose()
         DataSourcesListBox.DataSource = SourcePaths
         DataSourcesListBox.EndUpdate()
         ' Remove stays off until an item is clicked again after rebinding.
@@ -91,7 +92,7 @@ Public Class DataSourceDialog
         ' instead.
         If SourcePaths.Count <> 0 Then
 
-            Dim ADMChecked As Object = MainForm.ADMasterIDToolStripMenuItem.CheckOnClick
+            Dim ADMChecked As Object = MainForm.ADMasterIDToolStripMenuItem
 
             MainForm.GenerateReportOtherThanPriority(ADMChecked)
             MainForm.ADMListLabel.Text = MainForm.TranslateInfoText("ADMs List ordered by Master ID")

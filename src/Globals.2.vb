@@ -51,7 +51,7 @@ Partial Module Globals
                         RTT.GetValues(Dbfields)
                         Select Case Dbfields(0)
                             Case "CellName"
-                                If Not IsNothing(Dbfields(1)) Then CellName = Dbfields(1)
+                                If Not IsDBNull(Dbfields(1)) Then CellName = Dbfields(1)
                             Case "DBVersion"
                                 If Dbfields(1) IsNot DBNull.Value Then
                                     DBversion = Dbfields(1)
@@ -84,6 +84,9 @@ Partial Module Globals
                 v3DB_Command.CommandType = CommandType.Text
                 v3DB_Command.Connection = connection
                 connection.Open()
+                ' Each database starts its own records: the last record of the database before was
+                ' added already, and a SID met again here belongs to this database's cell and path.
+                DbSID = Nothing
                 Try
 
 

@@ -143,7 +143,7 @@ Partial Module Globals
                         dtrStateReader.GetValues(myobjArray)
                         Select Case myobjArray(0)
                             Case "CellName"
-                                If myobjArray(1) IsNot Nothing Then cellName = CStr(myobjArray(1))
+                                If myobjArray(1) IsNot DBNull.Value Then cellName = CStr(myobjArray(1))
                             Case "DBVersion"
                                 If myobjArray(1) IsNot DBNull.Value Then
                                     DBVersion_ID = CStr(myobjArray(1))
@@ -262,8 +262,7 @@ Partial Module Globals
     ''' <summary>
     ''' Flags entries older than HighlightNo days, drops entries older than CutOffNo days, then
     ''' keeps one entry per MasterID. Results are appended to FactoryADMListFromJournal, which is
-    ''' not cleared here. Blank or a single space turns either limit off. Other non-numeric text
-    ''' makes CLng throw.
+    ''' not cleared here. Text that is not a number, such as a blank, turns either limit off.
     ''' </summary>
     Public Sub HistoryAndConnectionLogOrdering(ByRef FJD As List(Of JournalBody), ByRef CutOffNo As String, ByRef HighlightNo As String)
         Dim tempFactoryADMListFromJournal As New List(Of JournalBody)
@@ -272,7 +271,7 @@ Partial Module Globals
 
         For Each ADM In FJD
             ADM.ToOld = False
-            If HighlightNo <> "" And HighlightNo <> " " Then
+            If IsNumeric(HighlightNo) Then
                 ' CLng rounds ("2.5" is stored as 2) while the comparison below uses the exact
                 ' CDbl value. If FJD is empty, neither setting is updated, but Save still runs.
                 My.Settings.HighlightHistoryDataOlderThan_Days = CLng(HighlightNo)
@@ -283,7 +282,7 @@ Partial Module Globals
                     ADM.ToOld = True
                 End If
             End If
-            If CutOffNo = "" Or CutOffNo = " " Then
+            If Not IsNumeric(CutOffNo) Then
                 tempFactoryADMListFromJournal.Add(ADM)
             Else
                 My.Settings.IgnoreHistoryDataOlderThan_Days = CLng(CutOffNo)
@@ -330,13 +329,13 @@ Partial Module Globals
 
         For Each Requal In FJD
             Requal.ToOld = False
-            If HighlightNo <> "" And HighlightNo <> " " Then
+            If IsNumeric(HighlightNo) Then
                 My.Settings.HighlightHistoryDataOlderThan_Days = CLng(HighlightNo)
                 If (Date.Today.ToOADate - CDbl(HighlightNo)) > Requal.TimeStamp.ToOADate Then
                     Requal.ToOld = True
                 End If
             End If
-            If CutOffNo = "" Or CutOffNo = " " Then
+            If Not IsNumeric(CutOffNo) Then
                 tempRequalificationADMListFromJournal.Add(Requal)
             Else
                 My.Settings.IgnoreHistoryDataOlderThan_Days = CLng(CutOffNo)

@@ -419,8 +419,8 @@ Partial Module Globals
             For ADMIndex As Integer = 0 To CurrentADMUsageList.Count - 1
 
                 If EarlyWarningCyclesFromUser = True Then
-                    ' CLng throws if the settings box holds non-numeric text. The box is read
-                    ' again for every tool.
+                    ' GetReportType unticks the option when the box holds no number. The box is
+                    ' read again for every tool.
                     EarlyWarningCycleLimit = CLng(PriorityReportSettings.UsersEarlyWarningCyclesBox.Text)
                 Else
                     EarlyWarningCycleLimit = CurrentADMUsageList(ADMIndex).EarlyWarningCycles
@@ -496,19 +496,20 @@ Partial Module Globals
                     ' numbers even when blank tools are skipped.
                     NumOfRowOnPriorityReportViewer += 1
                     ' Each If yields 1 when its condition trips, and Or-ing the integers colours
-                    ' the row red if any term is 1. A CyclesRemaining at or below zero trips it,
+                    ' the row red if any term is 1. An OK-for value (other than the Long.MaxValue none marker)
+                    ' or a CyclesRemaining at or below zero trips it,
                     ' and so does a DaysRemaining at or below zero unless it is the Long.MinValue
                     ' no-rate marker. Red is tested first, so an overdue row never shows as orange
                     ' or brown.
-                    If (If(CurrentADMUsageList(ADMIndex).InspectionOKFor_app <> Long.MaxValue OrElse CurrentADMUsageList(ADMIndex).InspectionOKFor_app > 0, 0, 1) Or
-                        If(CurrentADMUsageList(ADMIndex).ReplacementOKFor_app <> Long.MaxValue OrElse CurrentADMUsageList(ADMIndex).ReplacementOKFor_app > 0, 0, 1) Or
-                        If(CurrentADMUsageList(ADMIndex).RequalificationCyclesOKFor_app <> Long.MaxValue OrElse CurrentADMUsageList(ADMIndex).RequalificationCyclesOKFor_app > 0, 0, 1) Or
+                    If (If(CurrentADMUsageList(ADMIndex).InspectionOKFor_app = Long.MaxValue OrElse CurrentADMUsageList(ADMIndex).InspectionOKFor_app > 0, 0, 1) Or
+                        If(CurrentADMUsageList(ADMIndex).ReplacementOKFor_app = Long.MaxValue OrElse CurrentADMUsageList(ADMIndex).ReplacementOKFor_app > 0, 0, 1) Or
+                        If(CurrentADMUsageList(ADMIndex).RequalificationCyclesOKFor_app = Long.MaxValue OrElse CurrentADMUsageList(ADMIndex).RequalificationCyclesOKFor_app > 0, 0, 1) Or
                         If(CurrentADMUsageList(ADMIndex).CyclesRemaining <= 0, 1, 0) Or
                         If(CurrentADMUsageList(ADMIndex).DaysRemaining = Long.MinValue OrElse CurrentADMUsageList(ADMIndex).DaysRemaining > 0, 0, 1)) <> 0 Then
                         PriorityReportViewer.PriorityReportDataGridView.Rows(Tempvar).DefaultCellStyle.ForeColor = Color.Red
-                    ElseIf (If(CurrentADMUsageList(ADMIndex).InspectionOKFor_app <> Long.MaxValue OrElse CurrentADMUsageList(ADMIndex).InspectionOKFor_app > EarlyWarningCycleLimit, 0, 1) Or
-                        If(CurrentADMUsageList(ADMIndex).ReplacementOKFor_app <> Long.MaxValue OrElse CurrentADMUsageList(ADMIndex).ReplacementOKFor_app > EarlyWarningCycleLimit, 0, 1) Or
-                        If(CurrentADMUsageList(ADMIndex).RequalificationCyclesOKFor_app <> Long.MaxValue OrElse CurrentADMUsageList(ADMIndex).RequalificationCyclesOKFor_app > EarlyWarningCycleLimit, 0, 1) Or
+                    ElseIf (If(CurrentADMUsageList(ADMIndex).InspectionOKFor_app = Long.MaxValue OrElse CurrentADMUsageList(ADMIndex).InspectionOKFor_app > EarlyWarningCycleLimit, 0, 1) Or
+                        If(CurrentADMUsageList(ADMIndex).ReplacementOKFor_app = Long.MaxValue OrElse CurrentADMUsageList(ADMIndex).ReplacementOKFor_app > EarlyWarningCycleLimit, 0, 1) Or
+                        If(CurrentADMUsageList(ADMIndex).RequalificationCyclesOKFor_app = Long.MaxValue OrElse CurrentADMUsageList(ADMIndex).RequalificationCyclesOKFor_app > EarlyWarningCycleLimit, 0, 1) Or
                         If(CurrentADMUsageList(ADMIndex).CyclesRemaining > EarlyWarningCycleLimit OrElse CurrentADMUsageList(ADMIndex).CyclesRemaining <= 0, 0, 1) Or
                         If(CurrentADMUsageList(ADMIndex).DaysRemaining = Long.MinValue OrElse CurrentADMUsageList(ADMIndex).DaysRemaining > EarlyWarningDayLimit, 0, 1)) <> 0 Then
                         PriorityReportViewer.PriorityReportDataGridView.Rows(Tempvar).DefaultCellStyle.ForeColor = Color.Orange

@@ -574,8 +574,8 @@ Partial Module Globals
          For Counter1 As Integer = 0 To TmpADMPriorityList.Count - 1
 
             If EarlyWarningCyclesFromUser = True Then
-               ' Applies the same threshold to every tool. The box text is converted implicitly,
-               ' so text that is not a number throws.
+               ' Applies the same threshold to every tool. The box text is converted implicitly;
+               ' GetReportType unticks the option when it holds no number.
                UsersEarlyWarningCycles = PriorityReportSettings.UsersEarlyWarningCyclesBox.Text
             Else
                ' Without the user override, each tool's own threshold is used.

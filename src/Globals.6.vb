@@ -150,16 +150,16 @@ Partial Module Globals
 
                     If (ADM.MasterID = ADM_Prev_Body.MasterID) Then
                         Dim CutOffDaysTotall As Long = Math.Round(DateTime.Now.ToOADate())
-                        ' An empty box falls back to 1095 days. The cutoff is today's rounded
+                        ' A box without a number falls back to 1095 days. The cutoff is today's rounded
                         ' OADate minus these days, so only intervals ending inside that window
                         ' count.
-                        If (PriorityReportSettings.CutOffDaysBox.Text = "") Then
+                        If Not IsNumeric(PriorityReportSettings.CutOffDaysBox.Text) Then
                             CutOffDaysVal = 1095
                         Else
                             CutOffDaysVal = CLng(PriorityReportSettings.CutOffDaysBox.Text)
                         End If
                         Dim CutOffDaysTotal As Long = CutOffDaysTotall - CutOffDaysVal
-                        If (PriorityReportSettings.CutOffCyclesBox.Text = "") Then
+                        If Not IsNumeric(PriorityReportSettings.CutOffCyclesBox.Text) Then
                             CutOffCyclesVal = 1
                         Else
                             CutOffCyclesVal = CLng(PriorityReportSettings.CutOffCyclesBox.Text)
@@ -305,14 +305,13 @@ Partial Module Globals
                                     EMA_1 = 2 / (m + 1)
                                     EMA_Divisor = 1
 
-                                    For q As Long = 1 To m
+                                    For q As Long = 1 To m - 1
                                         EMA_Divisor = EMA_Divisor * (1 - EMA_1)
 
-                                        ' Rate m - q, counted back from the latest, is weighted by
-                                        ' (1 - EMA_1)^q. The latest rate is added once more with
-                                        ' weight 1 below, and eDividerTotal is the sum of all
-                                        ' weights.
-                                        EMA_2 = EMA_2 + (EMA_Divisor * DailyUsageRateTemp(m - q))
+                                        ' The rate q places back from the latest is weighted by
+                                        ' (1 - EMA_1)^q. The latest rate is added with weight 1
+                                        ' below, and eDividerTotal is the sum of all weights.
+                                        EMA_2 = EMA_2 + (EMA_Divisor * DailyUsageRateTemp(m - 1 - q))
 
                                         eDivider = eDivider + EMA_Divisor
 

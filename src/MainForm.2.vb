@@ -15,8 +15,13 @@ Partial Public Class MainForm
         Dim dgv As DataGridView = OtherReportDataGridView
         sf.LineAlignment = StringAlignment.Center
         sf.Trimming = StringTrimming.EllipsisCharacter
+        ' The page total counts the rows that fit under the header and above the 30-unit footer band,
+        ' as the page break below does, and one page more where the closing details (180 units) do
+        ' not fit under the rows of the last page.
+        Dim rowsPerPage As Integer = (e.MarginBounds.Height - 30) \ dgv.RowTemplate.Height - 1
+        NumberOfPages = dgv.RowCount \ rowsPerPage + 1
+        If dgv.RowCount Mod rowsPerPage > 0 And e.MarginBounds.Top + (dgv.RowCount Mod rowsPerPage + 1) * dgv.RowTemplate.Height + 180 > e.MarginBounds.Bottom Then NumberOfPages += 1
         While mRow < dgv.RowCount
-            NumberOfPages = CInt((dgv.RowCount / 32) + 1)
             Dim row As DataGridViewRow = dgv.Rows(mRow)
             Dim x As Single = e.MarginBounds.Left
             Dim rowHeight As Single = 0
@@ -45,6 +50,8 @@ Partial Public Class MainForm
                 x += rect.Width
                 rowHeight = Math.Max(rowHeight, rect.Height)
                 mbolPrintHeader = False
+                fillColor.Dispose()
+                textColor.Dispose()
             Next
             y += rowHeight
             mRow += 1
@@ -58,8 +65,8 @@ Partial Public Class MainForm
             End If
         End While
         'End of a page
-        Dim lastpage As Double = (dgv.RowCount / 32) - mPage
-        If lastpage > 0.8 Or lastpage < -0.8 Then
+        ' One more page carries the closing details when they do not fit under the rows.
+        If y + 180 > e.MarginBounds.Bottom Then
             y = y
             Dim pagextd As RectangleF = New RectangleF(10, y, 800, 30)
             e.Graphics.DrawString(TranslateInfoText("Page") + " " + CStr(mPage + 1) + " " + TranslateInfoText("of") + " " + CStr(NumberOfPages), dgv.Font, Brushes.Black, pagextd, sf)
@@ -153,7 +160,7 @@ Partial Public Class MainForm
                 While (rowCount < .RowCount)
                     Dim viewRow As DataGridViewRow = .Rows(rowCount)
                     For Each cell As DataGridViewCell In viewRow.Cells
-                        itemsList.Add(CStr(cell.Value))
+                        itemsList.Add(CStr(If(IsDBNull(cell.Value), "", cell.Value)))
                         myColor = OtherReportDataGridView.Rows(rowCount).DefaultCellStyle.ForeColor
                         If cellCount = OtherReportDataGridView.Columns.Count - 1 Then
                             PriorityReportViewer.ColumnAssociation(itemsList, OtherReportDataGridView.Columns.Count, myColor)
@@ -167,7 +174,7 @@ Partial Public Class MainForm
                 rowCount = 0
             End With
         Catch ex As Exception
-
+            MsgBox(TranslateInfoText("The report is incomplete") + ": " + ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
         RTFString += "\pard\par " 'add an empty line
@@ -197,8 +204,8 @@ Partial Public Class MainForm
             End If
             Try
                 My.Computer.Network.DownloadFile("http://www.tooling-vendor.example/download/admsentry/ftoupdate/fto_version.txt", My.Application.Info.DirectoryPath + "\updates\fto_version.txt")
-                Dim versionOnline As String = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath + "\updates\fto_version.txt")
-                rc = String.CompareOrdinal(versionOnline, Globals.ProdVersion)
+                Dim versionOnline As String = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath + "\updates\fto_version.txt").Trim
+                rc = New Version(versionOnline).CompareTo(New Version(Globals.ProdVersion))
                 If rc > 0 Then
                     DownloadProgress.Hide()
                     If (MsgBox(TranslateInfoText("A new FTO Software version") + " " + versionOnline + " " + TranslateInfoText("is available. Would you like to download and install it now") + "?", MsgBoxStyle.YesNo, TranslateInfoText("Product Update")) = MsgBoxResult.Yes) Then

@@ -19,23 +19,23 @@ Partial Public Class MainForm
         ' at the wrong header sets.
         Globals.ColumnHeadersJournalList.Clear()
         Globals.RequalificationADMListFromJournal.Clear()
-        Try
-            'This cycle goes through all source strings stored in SourcePathsOnLocalHD (each of which may contain a path to eTag database)
-            For Each DBLine As String In Globals.SourcePathsOnLocalHD
-                Dim DBreader As OleDb.OleDbDataReader
-                Dim DBreader_Info As OleDb.OleDbDataReader
-                Dim DBConnectionString As String = "Provider=Microsoft.Jet.OLEDB.4.0;" & "Data Source=" & DBLine & "; " & "Jet OLEDB:Database Password=YOUR_DATABASE_PASSWORD;"
-                Dim DBConnection As OleDb.OleDbConnection = New OleDb.OleDbConnection(DBConnectionString)
-                Dim DBCommand As OleDb.OleDbCommand = New OleDb.OleDbCommand
+        'This cycle goes through all source strings stored in SourcePathsOnLocalHD (each of which may contain a path to eTag database)
+        For Each DBLine As String In Globals.SourcePathsOnLocalHD
+            Dim DBreader As OleDb.OleDbDataReader
+            Dim DBreader_Info As OleDb.OleDbDataReader
+            Dim DBConnectionString As String = "Provider=Microsoft.Jet.OLEDB.4.0;" & "Data Source=" & DBLine & "; " & "Jet OLEDB:Database Password=YOUR_DATABASE_PASSWORD;"
+            Dim DBConnection As OleDb.OleDbConnection = New OleDb.OleDbConnection(DBConnectionString)
+            Dim DBCommand As OleDb.OleDbCommand = New OleDb.OleDbCommand
 
-                DBCommand.CommandType = CommandType.Text
-                DBCommand.Connection = DBConnection
-                Dim CellName As String = ""
-                Dim DBEPS_Version As String = "<undefined>"
+            DBCommand.CommandType = CommandType.Text
+            DBCommand.Connection = DBConnection
+            Dim CellName As String = ""
+            Dim DBEPS_Version As String = "<undefined>"
+            Try
                 Try
                     ' When Open fails, the Catch below swallows it and CellName stays "". The
                     ' journal query further down then throws on the closed connection, and the
-                    ' outer Catch skips every remaining source.
+                    ' outer Catch leaves this source out.
                     DBConnection.Open()
 
                     'Identify the cell name and database version for each source
@@ -53,7 +53,7 @@ Partial Public Class MainForm
                             ' DBVersion are ignored.
                             Select Case DB_Info(0)
                                 Case "CellName"
-                                    If DB_Info(1) IsNot Nothing Then
+                                    If DB_Info(1) IsNot DBNull.Value Then
                                         CellName = DB_Info(1)
                                     End If
                                 Case "DBVersion"
@@ -87,7 +87,7 @@ Partial Public Class MainForm
                         ' GetValues fills the array by position: 0 timestamp, 1 SID, 2 MasterID, 3
                         ' operator, 4 header flag, 5 to 34 column0 to column29. A table with fewer
                         ' than 35 fields makes DB(n) throw, and the outer Catch then ends reading
-                        ' of all remaining sources.
+                        ' of this source.
                         DBreader.GetValues(DB) 'Now put the values of each current record into the generated DB array
                         'Clear last row interrogated
                         RequalRow = New Globals.RequalBody
@@ -319,9 +319,11 @@ Partial Public Class MainForm
                 DBreader.Close()
 
                 DBConnection.Close()
-            Next
-        Catch ex As Exception
-        End Try
+            Catch ex As Exception
+                ' A source that cannot be opened or read is left out, and the next one is read.
+                DBConnection.Close()
+            End Try
+        Next
 
         ' Returns the shared global list itself, so callers see later changes to it, including the
         ' Clear at the start of the next call.
@@ -404,10 +406,9 @@ Partial Public Class MainForm
                         ' do not linger; only records of the selected device are evaluated again.
                         tooling_record.ToOld = False
                         If tooling_record.SIDstring = AnonymousADM_details.SIDstring Then
-                            If HistoryReportSettings.HighlightDataOlderThanTextBox.Text <> "" And HistoryReportSettings.HighlightDataOlderThanTextBox.Text <> " " Then
-                                ' Text from the settings dialog other than "" or a single space
-                                ' overwrites the stored limit, and the Save at the end keeps it
-                                ' for later sessions.
+                            If IsNumeric(HistoryReportSettings.HighlightDataOlderThanTextBox.Text) Then
+                                ' A number in the settings dialog overwrites the stored limit, and
+                                ' the Save at the end keeps it for later sessions.
                                 My.Settings.HighlightHistoryDataOlderThan_Days = HistoryReportSettings.HighlightDataOlderThanTextBox.Text
                             End If
                             ' Compares in OLE Automation days from midnight today. With a 30-day

@@ -349,7 +349,7 @@ Partial Public Class MainForm
         SelectedADMHistory.Clear()
         For Each Row As JournalBody In FactoryJournalData
             ' Rows past the ignore limit are left out, as HistoryAndConnectionLogOrdering does.
-            If Row.MasterID = ADM.MasterID AndAlso JournalRowIncluded(Row) AndAlso (IgnoreDataOlderThanValue.Trim = "" OrElse (Date.Today.ToOADate - CDbl(IgnoreDataOlderThanValue)) < Row.TimeStamp.ToOADate) Then
+            If Row.MasterID = ADM.MasterID AndAlso JournalRowIncluded(Row) AndAlso (Not IsNumeric(IgnoreDataOlderThanValue) OrElse (Date.Today.ToOADate - CDbl(IgnoreDataOlderThanValue)) < Row.TimeStamp.ToOADate) Then
                 SelectedADMHistory.Add(Row)
             End If
         Next

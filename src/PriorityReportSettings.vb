@@ -71,9 +71,8 @@ Public Class PriorityReportSettings
     Function GetReportType()
         Dim GetTypeOfReport As New Globals.ReportType
         GetTypeOfReport = New Globals.ReportType
-        ' Only "" and a single space count as blank. Any other text is taken as the day count and
-        ' must convert with CLng.
-        If HighlightDaysBox.Text <> "" And HighlightDaysBox.Text <> " " Then
+        ' Only a number is taken as the day count; any other text, such as a blank, counts as blank.
+        If IsNumeric(HighlightDaysBox.Text) Then
             GetTypeOfReport.HighlightDataOlderThanDays = HighlightDaysBox.Text
             My.Settings.HighlightPriorityDataOlderThan_Days = CLng(GetTypeOfReport.HighlightDataOlderThanDays)
         Else
@@ -126,7 +125,7 @@ Public Class PriorityReportSettings
             GetTypeOfReport.NoDR.CalculationRate.LastMasterIDChange = CheckBoxTillFirstMIDChanged.Checked
 
             'IgnoreUsesBelow value------------------
-            If CutOffCyclesBox.Text <> "" And CutOffCyclesBox.Text <> " " Then
+            If IsNumeric(CutOffCyclesBox.Text) Then
                 GetTypeOfReport.NoDR.CalculationRate.IgnoreUsesBelow = CutOffCyclesBox.Text
                 My.Settings.IgnorePriorityUsesBelow_Cycles = CLng(GetTypeOfReport.NoDR.CalculationRate.IgnoreUsesBelow)
             Else
@@ -135,7 +134,7 @@ Public Class PriorityReportSettings
                 GetTypeOfReport.NoDR.CalculationRate.IgnoreUsesBelow = 100
             End If
             'IgnoreDataOlderThan value--------------
-            If CutOffDaysBox.Text <> "" And CutOffDaysBox.Text <> " " Then
+            If IsNumeric(CutOffDaysBox.Text) Then
                 GetTypeOfReport.NoDR.CalculationRate.IgnoreDataOlderThan = CutOffDaysBox.Text
                 My.Settings.IgnorePriorityDataOlderThan_Days = CLng(GetTypeOfReport.NoDR.CalculationRate.IgnoreDataOlderThan)
             Else
@@ -175,26 +174,25 @@ Public Class PriorityReportSettings
             GetTypeOfReport.ReportTypeString = "Record Date"
         End If
 
-        ' The cycles threshold goes into the report only when its tick box is set and the box is
-        ' not blank. Otherwise GlobalThresholdCycles keeps the value ReportType starts with, and
+        ' The cycles threshold goes into the report only when its tick box is set and the box
+        ' holds a number. Otherwise GlobalThresholdCycles keeps the value ReportType starts with, and
         ' SaveSettings stores that value as UsersEarlyWarning.
         If CheckBoxEW0.Checked = True Then
             GetTypeOfReport.OverrideIndividualADMCyclesWarningThresholds = True
-            If UsersEarlyWarningCyclesBox.Text <> "" And UsersEarlyWarningCyclesBox.Text <> " " Then
+            If IsNumeric(UsersEarlyWarningCyclesBox.Text) Then
                 GetTypeOfReport.GlobalThresholdCycles = UsersEarlyWarningCyclesBox.Text
             End If
         End If
-        ' Text = Nothing is True for an empty box, because VB compares Nothing as an empty string;
-        ' a box holding only spaces passes. After the message the option is unticked, so the report
-        ' is built with each ADM's own thresholds, as the message offers.
+        ' A box that holds no number, such as an empty one, gets the message. After it the option is
+        ' unticked, so the report is built with each ADM's own thresholds, as the message offers.
         If EarlyWarningCyclesFromUser = True Then
-            If UsersEarlyWarningCyclesBox.Text = Nothing Then
+            If Not IsNumeric(UsersEarlyWarningCyclesBox.Text) Then
                 MsgBox("Please enter a new Early Warning value or unselect this option to use ADM's settings.")
                 CheckBoxEW0.Checked = False
             End If
         End If
         If EarlyWarningDaysFromUser = True Then
-            If UsersEarlyWarningDaysBox.Text = Nothing Then
+            If Not IsNumeric(UsersEarlyWarningDaysBox.Text) Then
                 MsgBox("Please enter a new Early Warning value or unselect this option to use ADM's settings.")
                 CheckBoxEW1.Checked = False
             End If
@@ -631,6 +629,12 @@ Public Class PriorityReportSettings
     ''' cut-offs come from settings.
     ''' </summary>
     Sub PreselectRadioButtonsForGroupedComponents()
+        ' Ticking days or cycles remaining reloads and enables their options, so both are set
+        ' before the fixed choices below.
+        CheckCyclesRem.Enabled = False
+        CheckCyclesRem.Checked = True
+        CheckDaysRem.Enabled = False
+        CheckDaysRem.Checked = True
         CheckAppID.Enabled = False
         CheckAppID.Checked = False
         CheckBoxCycleLimitedRequ.Enabled = False
@@ -655,10 +659,6 @@ Public Class PriorityReportSettings
         CheckBoxTimeLimitedRequ.Checked = False
         CheckCompID.Enabled = False
         CheckCompID.Checked = True
-        CheckCyclesRem.Enabled = False
-        CheckCyclesRem.Checked = True
-        CheckDaysRem.Enabled = False
-        CheckDaysRem.Checked = True
         CheckEarlyWarning.Enabled = False
         CheckEarlyWarning.Checked = False
         CheckLocation.Enabled = False

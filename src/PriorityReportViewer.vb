@@ -31,7 +31,7 @@ Public Class PriorityReportViewer
         MainForm.Visible = True
         PriorityRep = False
         Me.Visible = False
-        Dim ChckChck As Object = MainForm.ADMasterIDToolStripMenuItem.CheckOnClick
+        Dim ChckChck As Object = MainForm.ADMasterIDToolStripMenuItem
         MainForm.GenerateReportOtherThanPriority(ChckChck)
 
     End Sub
@@ -43,7 +43,7 @@ Public Class PriorityReportViewer
         MainForm.Visible = True
         PriorityRep = False
         Me.Visible = False
-        Dim ChckChck As Object = MainForm.ADMasterIDToolStripMenuItem.CheckOnClick
+        Dim ChckChck As Object = MainForm.ADMasterIDToolStripMenuItem
         MainForm.GenerateReportOtherThanPriority(ChckChck)
 
     End Sub
@@ -87,7 +87,7 @@ Public Class PriorityReportViewer
         ReportSaveDialog.FileName = datestring & ".rtf"
         ReportOpenDialog.Title = "Save file"
         ReportSaveDialog.Title = "Save file"
-        ' From here on, any error, including one while writing the file, ends the method with no
+        ' From here on, any error, including one while writing the file, ends the method with a
         ' message.
         On Error GoTo AllDone
 
@@ -118,6 +118,7 @@ Public Class PriorityReportViewer
         ' Writes RTFString as the structure builder left it, not a returned value.
         SaveAReport(ReportOpenDialog.FileName)
 AllDone:
+        If Err.Number <> 0 Then MsgBox(MainForm.TranslateInfoText("The report could not be saved") & ": " & Err.Description, MsgBoxStyle.Exclamation)
     End Sub
     Private Sub SaveAReport(ByRef pathname As String)
         Dim savedreportfile As System.IO.FileStream
@@ -126,9 +127,12 @@ AllDone:
         ' FileMode.Create truncates an existing file; the save dialog's overwrite prompt is the
         ' only confirmation.
         savedreportfile = System.IO.File.Open(pathname, IO.FileMode.Create)
-        bytestream = StringBytes(RTFString)
-        savedreportfile.Write(bytestream, 0, bytestream.Length)
-        savedreportfile.Close()
+        Try
+            bytestream = StringBytes(RTFString)
+            savedreportfile.Write(bytestream, 0, bytestream.Length)
+        Finally
+            savedreportfile.Close()
+        End Try
     End Sub
     ''' <summary>
     ''' Produces one byte per character from Asc, in line with the \ansicpg1252 header. An empty
@@ -180,7 +184,7 @@ AllDone:
         RTFString &= "\pard\intbl "
         RTFString &= "\b "
         For iCounter = 0 To UBound(columns) Step 2
-            RTFString &= columns(iCounter) & "\cell "
+            RTFString &= Replace(Replace(Replace(columns(iCounter), "\", "\\"), "{", "\{"), "}", "\}") & "\cell "
         Next iCounter
         RTFString &= "\b0 "
         RTFString &= "\row "
@@ -201,7 +205,8 @@ AllDone:
     ''' <summary>
     ''' Builds the whole RTF document into RTFString. The header row comes from column Names, while
     ''' printing uses HeaderText; then each grid row becomes one ColumnAssociation table. Any
-    ''' exception stops the rows early, but the settings code and closing brace are still appended.
+    ''' exception stops the rows early with a message, but the settings code and closing brace are
+    ''' still appended.
     ''' </summary>
     Public Function PriorityReportStructure() As String
         Dim Value As List(Of String)
@@ -223,7 +228,7 @@ AllDone:
                 Do While I < .RowCount
                     Dim PrintRow As DataGridViewRow = .Rows(I)
                     For Each Box As DataGridViewCell In PrintRow.Cells
-                        Value.Add(CStr(Box.Value))
+                        Value.Add(CStr(If(IsDBNull(Box.Value), "", Box.Value)))
                         TextColor = PriorityReportDataGridView.Rows(I).DefaultCellStyle.ForeColor
                         ' J counts cells in the row. The row is emitted once its last column is
                         ' reached, then Value is cleared for the next row.
@@ -239,6 +244,7 @@ AllDone:
                 I = 0
             End With
         Catch ex As Exception
+            MsgBox(MainForm.TranslateInfoText("The report is incomplete") & ": " & ex.Message, MsgBoxStyle.Exclamation)
         End Try
         RTFString &= "\pard\par "
         RTFString &= "Report settings code: " & ReportTypeCyclesString & ", " & ReportTypeDaysString & ", " & PrioritySettingsString & "."
@@ -268,9 +274,8 @@ AllDone:
         If TextColor = Color.Brown Then
             Header = "\cf3"
         End If
-        ' For 16 columns both the message and the row appear. Above 16 only the message shows and
-        ' nothing is appended; Size 0 appends nothing.
-        If Size > 15 Then MsgBox("To many columns to display...")
+        ' Above 16 columns only the message shows and nothing is appended; Size 0 appends nothing.
+        If Size > 16 Then MsgBox("To many columns to display...")
         If Size = 16 Then
             RTFString &= Header & RTFTableString(Value(0), 650, Value(1), 650, Value(2), 650, Value(3), 650, Value(4), 650, Value(5), 650, Value(6), 650, Value(7), 650, Value(8), 650, Value(9), 650, Value(10), 650, Value(11), 650, Value(12), 650, Value(13), 650, Value(14), 650, Value(15), 650) & Footer
         End If
@@ -371,10 +376,13 @@ AllDone:
             .LineAlignment = StringAlignment.Center
             .Trimming = StringTrimming.EllipsisCharacter
         End With
+        ' The page total counts the rows that fit under the header and above the 30-unit footer
+        ' band, as the page break below does, and one page more where the closing footer (90
+        ' units) does not fit under the rows of the last page.
+        Dim RowsPerPage As Integer = (e.MarginBounds.Height - 30) \ pageGridView.RowTemplate.Height - 1
+        NumberOfPages = pageGridView.RowCount \ RowsPerPage + 1
+        If pageGridView.RowCount Mod RowsPerPage > 0 And e.MarginBounds.Top + (pageGridView.RowCount Mod RowsPerPage + 1) * pageGridView.RowTemplate.Height + 90 > e.MarginBounds.Bottom Then NumberOfPages += 1
         Do While (mRow < pageGridView.RowCount)
-            ' The page total assumes 32 rows a page, and CInt rounds to the nearest whole number.
-            ' 70 rows gives 70 / 32 + 1 = 3.19, so 3; 90 rows gives 3.81, so 4.
-            NumberOfPages = CInt(pageGridView.RowCount / 32 + 1)
             Dim Row As DataGridViewRow = pageGridView.Rows(mRow)
             Dim LeftEdge As Single = e.MarginBounds.Left
             Dim MaxCellHeight As Single = 0
@@ -437,6 +445,8 @@ AllDone:
 
                 MaxCellHeight = Math.Max(MaxCellHeight, RecRect.Height)
                 Heading = False
+                Brush.Dispose()
+                brushColor.Dispose()
             Next
             'Move down
             sngTop += MaxCellHeight
@@ -460,12 +470,9 @@ AllDone:
             End If
         Loop ' mRow<pageGridView.RowCount
 
-        ' Decides, after the last row, whether to ask for one more page. modRow is the row count
-        ' in 32-row pages minus the pages already finished. For example, 40 rows with mPage 0
-        ' gives 1.25, which is above 0.8, so a further page is requested that carries only the
-        ' closing footer.
-        Dim modRow As Double = pageGridView.RowCount / 32 - mPage
-        If modRow > 0.8 Or modRow < -0.8 Then
+        ' Decides, after the last row, whether to ask for one more page: when the closing footer
+        ' (90 units) does not fit under the rows, a further page carries only the footer.
+        If sngTop + 90 > e.MarginBounds.Bottom Then
             Dim bottomcenter As Single
             bottomcenter = sngTop
             Dim PageCountFooter As New RectangleF(10, bottomcenter, 800, 30)
@@ -476,8 +483,7 @@ AllDone:
             mPage += 1
             Exit Sub
         End If
-        ' Reached once every row is drawn, and straight away for an empty grid. With an empty grid
-        ' NumberOfPages is never set, so the footer reads page 1 of 0.
+        ' Reached once every row is drawn, and straight away for an empty grid.
         If mRow = pageGridView.RowCount Then
             Dim bottomcenter As Single
             bottomcenter = sngTop

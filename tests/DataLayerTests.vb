@@ -42,6 +42,40 @@ Public Class DataLayerTests
     End Sub
 
     <Fact>
+    Sub OldLayoutSidMetAgainInTheNextDatabaseIsARecordOfThatDatabase()
+        ' An applicator moved from cell 1 to cell 2, both of the old layout: the newer record is shown, with its own cell.
+        Dim one = New AdmDatabase("moved-1.data", "Cell 1", "5").OldTool("S-M", "M-7", "Line 1", 100, "Crimper", 4000)
+        Dim two = New AdmDatabase("moved-2.data", "Cell 2", "5") _
+            .Row("ToolingRegistrySnapshot", "SID", "S-M", "Timestamp", Stamp.AddDays(1), "Property", "App_Location", "Value", "Line 2") _
+            .Row("ToolingRegistrySnapshot", "SID", "S-M", "Timestamp", Stamp.AddDays(1), "Property", "MasterID", "Value", "M-7")
+        Ui.Run(Sub()
+                   UseSources(one, two)
+                   Dim order As Object = Window().ADMasterIDToolStripMenuItem
+                   HarvestDataFromAllSources_Snapshot(order, New ReportType)
+
+                   Dim moved = Assert.Single(FactoryADMListFromSnapshot)
+                   Assert.Equal({"Line 2", "Cell 2", two.Path}, {moved.LastKnownLocation, moved.CellName, moved.DBLink})
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub ReadersTakeADatabaseWhoseCellNameIsNull()
+        Dim db = New AdmDatabase("nullcell.data", Nothing, "6").Tool("S-N", "M-N", "Line 1", 10) _
+            .Row("ToolingEditsJournal", "Timestamp", Stamp, "SID", "S-N", "MasterID", "M-N", "Field", "CONNECTED") _
+            .Row("RequalificationJournal", "Timestamp", Stamp, "SID", "S-N", "MasterID", "M-N", "ColumnNameChanged", False, "Column0", "7")
+        Ui.Run(Sub()
+                   UseSources(db)
+                   Dim order As Object = Window().ADMasterIDToolStripMenuItem
+                   Assert.Empty(MessageBoxes(Sub() HarvestDataFromAllSources_Snapshot(order, New ReportType)))
+                   Assert.Equal({"M-N"}, FactoryADMListFromSnapshot.Select(Function(a) a.MasterID))
+                   Assert.Empty(MessageBoxes(Sub() HarvestDataFromAllSources_Journal()))
+                   Assert.Equal({"M-N"}, FactoryJournalData.Select(Function(r) r.MasterID))
+                   Window().HarvestDataFromRequalJournal()
+                   Assert.Equal({"7"}, RequalificationJournalData.Select(Function(r) r.column0))
+               End Sub)
+    End Sub
+
+    <Fact>
     Sub JournalReadsTheEditsOfTwoDatabases()
         Dim a = New AdmDatabase("journal-a.data", "Cell A", "6") _
             .Row("ToolingEditsJournal", "Timestamp", Stamp, "Count", 1200, "CycleRemaining", 3800, "SID", "S-1", "MasterID", "M-1", "OperatorsName", "Ann",
@@ -71,8 +105,12 @@ Public Class DataLayerTests
             db.Row("RequalificationJournal", "Timestamp", Stamp.AddHours(i), "SID", "S-1", "MasterID", "M-1", "OperatorsName", "Ann", "ColumnNameChanged", r(0), "Column0", r(1), "Column1", r(2))
             i += 1
         Next
+        ' A source that is no database comes first: it is left out, and the next one is still read.
+        Dim broken = Path.Combine(AdmDatabase.Folder, "broken.data")
+        File.WriteAllText(broken, "not a database")
         Ui.Run(Sub()
                    UseSources(db)
+                   SourcePathsOnLocalHD.Insert(0, broken)
                    Window().HarvestDataFromRequalJournal()
 
                    Assert.Equal({"Height", "Pull force"}, ColumnHeadersJournalList.Select(Function(h) h.column0))

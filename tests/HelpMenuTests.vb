@@ -76,15 +76,18 @@ Public Class HelpMenuTests
                                            Assert.Equal("9.0.0.0", File.ReadAllText(Path.Combine(updates, "fto_version.txt")))
                                            Assert.False(File.Exists(Path.Combine(updates, "setup.exe")))
 
-                                           File.WriteAllText(Path.Combine(offer, "fto_version.txt"), ProdVersion)
-                                           Assert.Equal({"You have the latest version of the software. No updates are needed."},
-                                                        MessageBoxes(AddressOf w.CheckForUpdatesToolStripMenuItem.PerformClick))
+                                           ' The same version, also with the line end that a text file ends with.
+                                           For Each version In {ProdVersion, ProdVersion & Environment.NewLine}
+                                               File.WriteAllText(Path.Combine(offer, "fto_version.txt"), version)
+                                               Assert.Equal({"You have the latest version of the software. No updates are needed."},
+                                                            MessageBoxes(AddressOf w.CheckForUpdatesToolStripMenuItem.PerformClick))
+                                           Next
                                            Assert.False(Dialogs().DownloadProgress.Visible)
                                        End Sub)
             Finally
                 WebRequest.DefaultWebProxy = proxy
             End Try
-            Assert.Equal({"GET " & url & "fto_version.txt 200 OK", "GET " & url & "fto_version.txt 200 OK"}, server.Requests())
+            Assert.Equal(Enumerable.Repeat("GET " & url & "fto_version.txt 200 OK", 3), server.Requests())
         End Using
     End Sub
 

@@ -166,6 +166,14 @@ Public Class JournalViewTests
                    w.ADMsViewListBox.SelectedIndex = 1
                    Assert.Equal({"300"}, Column(grid, "column0"))
                    Assert.Equal({"Force", "Height"}, headers(0))
+                   ' Highlight text that is no number changes no limit, on a pick or on Update.
+                   Dim settings = Dialogs().HistoryReportSettings
+                   settings.HighlightDataOlderThanTextBox.Text = "abc"
+                   w.ADMsViewListBox.SelectedIndex = 0
+                   Assert.Equal({"120", "100"}, Column(grid, "column0"))
+                   settings.GenerateReportButton.PerformClick()
+                   Assert.Equal({"M-1", "M-2"}, Listed(w))
+                   Assert.Equal(365L, Program.Settings.HighlightHistoryDataOlderThan_Days)
                End Sub)
     End Sub
 
@@ -189,7 +197,8 @@ Public Class JournalViewTests
                    Assert.Empty(refusals)
                    Dim rtf = IO.File.ReadAllText(file)
                    For Each row As DataGridViewRow In grid.Rows
-                       Dim at = rtf.IndexOf(String.Concat(row.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(c.Value) & "\cell ")))
+                       ' A backslash, as in the path of the source's copy, is written as RTF's \\.
+                       Dim at = rtf.IndexOf(String.Concat(row.Cells.Cast(Of DataGridViewCell).Select(Function(c) If(CStr(c.Value), "").Replace("\", "\\") & "\cell ")))
                        Assert.True(at > 0, "row " & row.Index)
                        ' A brown row's table begins with \cf3 (brown); the one before it ends with \cf0.
                        Assert.Equal(row.DefaultCellStyle.ForeColor = Color.Brown, rtf.LastIndexOf("\cf3", at) > rtf.LastIndexOf("\cf0", at))
@@ -201,22 +210,33 @@ Public Class JournalViewTests
     <Fact>
     Sub PrintPreviewRendersEveryPageAndEndsWithTheSettingsCode()
         Dim db As New AdmDatabase("print.data", "Cell P", "6")
-        For day = 1 To 45
+        For day = 1 To 50
             Edit(db, day, "S-1", "M-1", "Anvil", True, "row " & day)
+            If day <= 26 Then Edit(db, day, "S-2", "M-2", "Anvil", True, "row " & day)
         Next
         InView(Function(w) w.HistoryReportToolStripMenuItem, {db},
                Sub(w, grid)
-                   Assert.Equal(45, grid.RowCount)
+                   Assert.Equal(50, grid.RowCount)
                    Assert.True(Answering("PrintPreviewDialog", Sub(preview) preview.Close(), AddressOf w.PrintPreviewToolStripMenuItem.PerformClick))
                    Assert.True(w.OtherReportPrintDocument.DefaultPageSettings.Landscape)
 
-                   Dim calls As New List(Of Boolean)
-                   Dim controller As New PreviewPrintController
-                   AddHandler w.OtherReportPrintDocument.PrintPage, Sub(s, e) calls.Add(e.HasMorePages)
-                   w.OtherReportPrintDocument.PrintController = controller
-                   w.OtherReportPrintDocument.Print()
-                   Assert.Equal(2, controller.GetPreviewPageInfo().Length)
-                   Assert.Equal({True, False}, calls)
+                   ' Each page: whether one follows, and the page total of its footer (the last page's is reset to 0).
+                   Dim calls As New List(Of String)
+                   Dim total = GetType(MainForm).GetField("NumberOfPages", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                   AddHandler w.OtherReportPrintDocument.PrintPage, Sub(s, e) calls.Add(e.HasMorePages & " " & total.GetValue(w))
+                   Dim pages = Function()
+                                   calls.Clear()
+                                   Dim controller As New PreviewPrintController
+                                   w.OtherReportPrintDocument.PrintController = controller
+                                   w.OtherReportPrintDocument.Print()
+                                   Assert.Equal(calls.Count, controller.GetPreviewPageInfo().Length)
+                                   Return calls.ToArray()
+                               End Function
+                   Assert.Equal({"True 2", "False 0"}, pages())
+                   ' 26 rows and the closing details fit on one page.
+                   w.ADMsViewListBox.SelectedIndex = 1
+                   Assert.Equal(26, grid.RowCount)
+                   Assert.Equal({"False 0"}, pages())
                End Sub)
     End Sub
 End Class

@@ -122,7 +122,7 @@ Public Class PriorityReportTests
                        Dim settings = Dialogs().PriorityReportSettings
                        settings.ShowSubRatesCheckBox.Checked = True
                        Dim radios = {settings.RadioMean, settings.RadioHarmonic_mean, settings.RadioMedian, settings.RadioMin, settings.RadioMax, settings.RadioWeightedMovAve, settings.RadioExpMovAve}
-                       Dim rates = {315, 213, 320, 100, 400, 276, 306}
+                       Dim rates = {315, 213, 320, 100, 400, 276, 280}
                        For i = 0 To radios.Length - 1
                            radios(i).Checked = True
                            Assert.Empty(MessageBoxes(AddressOf settings.Update_Btn.PerformClick))
@@ -156,7 +156,7 @@ Public Class PriorityReportTests
     End Sub
 
     <Fact>
-    Sub EmptyCutOffBoxesTakeTheFallbacks()
+    Sub CutOffBoxesWithoutANumberTakeTheFallbacks()
         Prefs()
         Dim db = Adm(New AdmDatabase("cutoff.data", "Cell U", "6"), "U-1", Daily(50), "ComponentName_1", "Crimper", "InspectionOKFor_1", 1000)
         WithReport({db}, Function(w) w.EngineeringOverviewApplicatorLevelInfoToolStripMenuItem,
@@ -167,21 +167,29 @@ Public Class PriorityReportTests
                        Assert.Empty(MessageBoxes(AddressOf settings.Update_Btn.PerformClick))
                        ' Uses of 50 a day count once the 100 of the box is gone: 1000 cycles last 20 days.
                        Assert.Equal({"U-1 1000 20 50 Black"}, Rows(grid, "Applicator", "Cycles Remaining", "Days Remaining", "At Daily Usage Rate"))
+                       ' So do text and spaces, in these boxes and the highlight box.
+                       settings.CutOffCyclesBox.Text = "abc"
+                       settings.CutOffDaysBox.Text = "   "
+                       settings.HighlightDaysBox.Text = "x"
+                       Assert.Empty(MessageBoxes(AddressOf settings.Update_Btn.PerformClick))
+                       Assert.Equal({"U-1 1000 20 50 Black"}, Rows(grid, "Applicator", "Cycles Remaining", "Days Remaining", "At Daily Usage Rate"))
                    End Sub)
     End Sub
 
     <Fact>
-    Sub GlobalThresholdWithAnEmptyBoxWarnsAndUsesTheAdmsOwn()
+    Sub GlobalThresholdWithoutANumberWarnsAndUsesTheAdmsOwn()
         Prefs()
         Dim db = Adm(New AdmDatabase("threshold.data", "Cell T", "6"), "T-1", Daily(100), "ComponentName_1", "Crimper", "InspectionOKFor_1", 900, "EarlyWarningCycles", 1000, "EarlyWarningDays", 5)
         WithReport({db}, Function(w) w.EngineeringOverviewApplicatorLevelInfoToolStripMenuItem,
                    Sub(w, grid)
                        Dim settings = Dialogs().PriorityReportSettings
-                       settings.CheckBoxEW0.Checked = True
-                       settings.UsersEarlyWarningCyclesBox.Text = ""
-                       Assert.Equal({"Please enter a new Early Warning value or unselect this option to use ADM's settings."}, MessageBoxes(AddressOf settings.Update_Btn.PerformClick))
-                       Assert.Equal({"T-1 900 Orange"}, Rows(grid, "Applicator", "Cycles Remaining"))  ' 900 <= the ADM's 1000
-                       Assert.False(Program.Settings.SetEarlyWarningCyclesTicked)
+                       For Each typed In {"", "abc"}
+                           settings.CheckBoxEW0.Checked = True
+                           settings.UsersEarlyWarningCyclesBox.Text = typed
+                           Assert.Equal({"Please enter a new Early Warning value or unselect this option to use ADM's settings."}, MessageBoxes(AddressOf settings.Update_Btn.PerformClick))
+                           Assert.Equal({"T-1 900 Orange"}, Rows(grid, "Applicator", "Cycles Remaining"))  ' 900 <= the ADM's 1000
+                           Assert.False(Program.Settings.SetEarlyWarningCyclesTicked)
+                       Next
                    End Sub)
     End Sub
 
@@ -203,7 +211,44 @@ Public Class PriorityReportTests
         Settings.CheckBoxDaysRem = False : Settings.Save()  ' as fresh settings have it
         Dim db = Adm(New AdmDatabase("due.data", "Cell D", "6"), "D-1", Daily(500), "ComponentName_1", "Die", "ReplacementOKFor_1", 1500, "EarlyWarningCycles", 1000, "EarlyWarningDays", 10)
         WithReport({db}, Function(w) w.ShoppingListToolStripMenuItem,
-                   Sub(w, grid) Assert.Equal({"Die 1 0 Black"}, Rows(grid, "Component", "Number of warnings in range", "Number of components used in the last 12 months")))
+                   Sub(w, grid)
+                       Assert.Equal({"Die 1 0 Black"}, Rows(grid, "Component", "Number of warnings in range", "Number of components used in the last 12 months"))
+                       ' Days until replacement only, fixed: not the saved days until inspection.
+                       Dim settings = Dialogs().PriorityReportSettings
+                       Assert.Equal({False, False, True, False}, {settings.CheckBoxDaysTillInspection.Checked, settings.CheckBoxDaysTillInspection.Enabled,
+                                                                  settings.CheckBoxDaysTillReplacement.Checked, settings.CheckBoxDaysTillReplacement.Enabled})
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Sub PrintPreviewPagesAndTheirTotal()
+        Prefs()
+        Dim components = Enumerable.Range(1, 9).SelectMany(Function(n) New Object() {"ComponentName_" & n, "C" & n, "InspectionOKFor_" & n, 1000 * n}).ToArray()
+        Dim few = New AdmDatabase("print-27.data", "Cell P", "6")
+        Dim many = New AdmDatabase("print-54.data", "Cell P", "6")
+        For i = 1 To 6
+            If i <= 3 Then Adm(few, "P-" & i, Daily(300), components)
+            Adm(many, "P-" & i, Daily(300), components)
+        Next
+        ' Each page of the purchasing overview: whether one follows, and the page total of its footer (the last page's is reset to 0).
+        For Each report In {(few, 27, {"False 0"}), (many, 54, {"True 2", "False 0"})}
+            WithReport({report.Item1}, Function(w) w.PurchasingOverviewComponentLevelInfoToolStripMenuItem,
+                       Sub(w, grid)
+                           Assert.Equal(report.Item2, grid.RowCount)
+                           Dim viewer = Dialogs().PriorityReportViewer
+                           Assert.True(Answering("PrintPreviewDialog", Sub(preview) preview.Close(), AddressOf viewer.PrintPreviewToolStripMenuItem.PerformClick))
+                           Dim total = GetType(PriorityReportViewer).GetField("NumberOfPages", BindingFlags.NonPublic Or BindingFlags.Instance)
+                           Dim calls As New List(Of String)
+                           Dim record As System.Drawing.Printing.PrintPageEventHandler = Sub(s, e) calls.Add(e.HasMorePages & " " & total.GetValue(viewer))
+                           AddHandler viewer.PriorityReportPrintDocument.PrintPage, record
+                           Dim controller As New System.Drawing.Printing.PreviewPrintController
+                           viewer.PriorityReportPrintDocument.PrintController = controller
+                           viewer.PriorityReportPrintDocument.Print()
+                           RemoveHandler viewer.PriorityReportPrintDocument.PrintPage, record
+                           Assert.Equal(report.Item3, calls)
+                           Assert.Equal(calls.Count, controller.GetPreviewPageInfo().Length)
+                       End Sub)
+        Next
     End Sub
 
     ''' <summary>Runs action while a timer answers Mono's save dialog with fileName (Cancel if it stays open).</summary>
