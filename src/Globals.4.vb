@@ -496,8 +496,8 @@ Partial Module Globals
                     ' numbers even when blank tools are skipped.
                     NumOfRowOnPriorityReportViewer += 1
                     ' Each If yields 1 when its condition trips, and Or-ing the integers colours
-                    ' the row red if any term is 1. An OK-for value (other than the Long.MaxValue none marker)
-                    ' or a CyclesRemaining at or below zero trips it,
+                    ' the row red if any term is 1. An OK-for value other than the Long.MaxValue
+                    ' none marker, or a CyclesRemaining, at or below zero trips it,
                     ' and so does a DaysRemaining at or below zero unless it is the Long.MinValue
                     ' no-rate marker. Red is tested first, so an overdue row never shows as orange
                     ' or brown.

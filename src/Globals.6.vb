@@ -150,9 +150,9 @@ Partial Module Globals
 
                     If (ADM.MasterID = ADM_Prev_Body.MasterID) Then
                         Dim CutOffDaysTotall As Long = Math.Round(DateTime.Now.ToOADate())
-                        ' A box without a number falls back to 1095 days. The cutoff is today's rounded
-                        ' OADate minus these days, so only intervals ending inside that window
-                        ' count.
+                        ' A box without a number falls back to 1095 days. The cutoff is today's
+                        ' rounded OADate minus these days, so only intervals ending inside that
+                        ' window count.
                         If Not IsNumeric(PriorityReportSettings.CutOffDaysBox.Text) Then
                             CutOffDaysVal = 1095
                         Else

@@ -175,8 +175,8 @@ Public Class PriorityReportSettings
         End If
 
         ' The cycles threshold goes into the report only when its tick box is set and the box
-        ' holds a number. Otherwise GlobalThresholdCycles keeps the value ReportType starts with, and
-        ' SaveSettings stores that value as UsersEarlyWarning.
+        ' holds a number. Otherwise GlobalThresholdCycles keeps the value ReportType starts with,
+        ' and SaveSettings stores that value as UsersEarlyWarning.
         If CheckBoxEW0.Checked = True Then
             GetTypeOfReport.OverrideIndividualADMCyclesWarningThresholds = True
             If IsNumeric(UsersEarlyWarningCyclesBox.Text) Then

@@ -152,6 +152,15 @@ Public Class PriorityReportTests
                        ' A second Save writes the report again, not the main window's grid.
                        AnswerSaveDialog(viewer.ReportSaveDialog, file & "2", AddressOf viewer.SaveToolStripMenuItem.PerformClick)
                        Assert.Contains("\b R-2\cell 9000\cell 45\cell 200\cell \b0", IO.File.ReadAllText(file & "2"))
+                       ' Sixteen columns, the most a saved report holds, are saved with no message.
+                       Dim settings = Dialogs().PriorityReportSettings
+                       For Each box In {settings.ShowSubRatesCheckBox, settings.ShowSubCyclesCheckBox, settings.CheckEarlyWarning, settings.CheckLocation, settings.CheckRecordDate}
+                           box.Checked = True
+                       Next
+                       Assert.Empty(MessageBoxes(AddressOf settings.Update_Btn.PerformClick))
+                       Assert.Equal(16, grid.ColumnCount)
+                       AnswerSaveDialog(viewer.ReportSaveDialog, file & "3", AddressOf viewer.SaveToolStripMenuItem.PerformClick)
+                       Assert.Contains("\b R-2\cell 9000\cell", IO.File.ReadAllText(file & "3"))
                    End Sub)
     End Sub
 
