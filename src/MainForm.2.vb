@@ -15,12 +15,8 @@ Partial Public Class MainForm
         Dim dgv As DataGridView = OtherReportDataGridView
         sf.LineAlignment = StringAlignment.Center
         sf.Trimming = StringTrimming.EllipsisCharacter
-        ' The page total counts the rows that fit under the header and above the 30-unit footer band,
-        ' as the page break below does, and one page more where the closing details (180 units) do
-        ' not fit under the rows of the last page.
-        Dim rowsPerPage As Integer = (e.MarginBounds.Height - 30) \ dgv.RowTemplate.Height - 1
-        NumberOfPages = dgv.RowCount \ rowsPerPage + 1
-        If dgv.RowCount Mod rowsPerPage > 0 And e.MarginBounds.Top + (dgv.RowCount Mod rowsPerPage + 1) * dgv.RowTemplate.Height + 180 > e.MarginBounds.Bottom Then NumberOfPages += 1
+        ' The closing details take 180 units.
+        NumberOfPages = PriorityReportViewer.PageTotal(dgv, e.MarginBounds, 180)
         While mRow < dgv.RowCount
             Dim row As DataGridViewRow = dgv.Rows(mRow)
             Dim x As Single = e.MarginBounds.Left

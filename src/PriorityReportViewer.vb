@@ -352,6 +352,18 @@ AllDone:
     End Sub
 
     ''' <summary>
+    ''' The pages that printing grid takes: the rows that fit under the header and above the
+    ''' 30-unit footer band, as the page breaks of both print pages do, and one page more where the
+    ''' closing footer (FooterHeight units) does not fit under the rows of the last page.
+    ''' </summary>
+    Public Shared Function PageTotal(ByVal grid As DataGridView, ByVal Bounds As Rectangle, ByVal FooterHeight As Integer) As Integer
+        Dim RowsPerPage As Integer = (Bounds.Height - 30) \ grid.RowTemplate.Height - 1
+        Dim LastPageRows As Integer = grid.RowCount Mod RowsPerPage
+        PageTotal = grid.RowCount \ RowsPerPage + 1
+        If LastPageRows > 0 And Bounds.Top + (LastPageRows + 1) * grid.RowTemplate.Height + FooterHeight > Bounds.Bottom Then PageTotal += 1
+    End Function
+
+    ''' <summary>
     ''' These fields carry state between PrintPage calls. They are reset only when the closing
     ''' footer is drawn, so one print or preview run must finish before the next starts.
     ''' </summary>
@@ -376,12 +388,7 @@ AllDone:
             .LineAlignment = StringAlignment.Center
             .Trimming = StringTrimming.EllipsisCharacter
         End With
-        ' The page total counts the rows that fit under the header and above the 30-unit footer
-        ' band, as the page break below does, and one page more where the closing footer (90
-        ' units) does not fit under the rows of the last page.
-        Dim RowsPerPage As Integer = (e.MarginBounds.Height - 30) \ pageGridView.RowTemplate.Height - 1
-        NumberOfPages = pageGridView.RowCount \ RowsPerPage + 1
-        If pageGridView.RowCount Mod RowsPerPage > 0 And e.MarginBounds.Top + (pageGridView.RowCount Mod RowsPerPage + 1) * pageGridView.RowTemplate.Height + 90 > e.MarginBounds.Bottom Then NumberOfPages += 1
+        NumberOfPages = PageTotal(pageGridView, e.MarginBounds, 90)
         Do While (mRow < pageGridView.RowCount)
             Dim Row As DataGridViewRow = pageGridView.Rows(mRow)
             Dim LeftEdge As Single = e.MarginBounds.Left

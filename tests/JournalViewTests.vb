@@ -1,5 +1,4 @@
 Imports System.Drawing
-Imports System.Drawing.Printing
 Imports System.IO
 Imports FactoryToolingOverview
 
@@ -220,23 +219,11 @@ Public Class JournalViewTests
                    Assert.True(Answering("PrintPreviewDialog", Sub(preview) preview.Close(), AddressOf w.PrintPreviewToolStripMenuItem.PerformClick))
                    Assert.True(w.OtherReportPrintDocument.DefaultPageSettings.Landscape)
 
-                   ' Each page: whether one follows, and the page total of its footer (the last page's is reset to 0).
-                   Dim calls As New List(Of String)
-                   Dim total = GetType(MainForm).GetField("NumberOfPages", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                   AddHandler w.OtherReportPrintDocument.PrintPage, Sub(s, e) calls.Add(e.HasMorePages & " " & total.GetValue(w))
-                   Dim pages = Function()
-                                   calls.Clear()
-                                   Dim controller As New PreviewPrintController
-                                   w.OtherReportPrintDocument.PrintController = controller
-                                   w.OtherReportPrintDocument.Print()
-                                   Assert.Equal(calls.Count, controller.GetPreviewPageInfo().Length)
-                                   Return calls.ToArray()
-                               End Function
-                   Assert.Equal({"True 2", "False 0"}, pages())
+                   Assert.Equal({"True 2", "False 0"}, PreviewedPages(w.OtherReportPrintDocument, w))
                    ' 26 rows and the closing details fit on one page.
                    w.ADMsViewListBox.SelectedIndex = 1
                    Assert.Equal(26, grid.RowCount)
-                   Assert.Equal({"False 0"}, pages())
+                   Assert.Equal({"False 0"}, PreviewedPages(w.OtherReportPrintDocument, w))
                End Sub)
     End Sub
 End Class

@@ -171,17 +171,15 @@ Public Class PriorityReportTests
         WithReport({db}, Function(w) w.EngineeringOverviewApplicatorLevelInfoToolStripMenuItem,
                    Sub(w, grid)
                        Dim settings = Dialogs().PriorityReportSettings
-                       settings.CutOffCyclesBox.Text = ""
-                       settings.CutOffDaysBox.Text = ""
-                       Assert.Empty(MessageBoxes(AddressOf settings.Update_Btn.PerformClick))
-                       ' Uses of 50 a day count once the 100 of the box is gone: 1000 cycles last 20 days.
-                       Assert.Equal({"U-1 1000 20 50 Black"}, Rows(grid, "Applicator", "Cycles Remaining", "Days Remaining", "At Daily Usage Rate"))
-                       ' So do text and spaces, in these boxes and the highlight box.
-                       settings.CutOffCyclesBox.Text = "abc"
-                       settings.CutOffDaysBox.Text = "   "
-                       settings.HighlightDaysBox.Text = "x"
-                       Assert.Empty(MessageBoxes(AddressOf settings.Update_Btn.PerformClick))
-                       Assert.Equal({"U-1 1000 20 50 Black"}, Rows(grid, "Applicator", "Cycles Remaining", "Days Remaining", "At Daily Usage Rate"))
+                       ' Empty boxes, then text and spaces in these boxes and the highlight box.
+                       For Each typed In {({"", "", "365"}), ({"abc", "   ", "x"})}
+                           settings.CutOffCyclesBox.Text = typed(0)
+                           settings.CutOffDaysBox.Text = typed(1)
+                           settings.HighlightDaysBox.Text = typed(2)
+                           Assert.Empty(MessageBoxes(AddressOf settings.Update_Btn.PerformClick))
+                           ' Uses of 50 a day count once the 100 of the box is gone: 1000 cycles last 20 days.
+                           Assert.Equal({"U-1 1000 20 50 Black"}, Rows(grid, "Applicator", "Cycles Remaining", "Days Remaining", "At Daily Usage Rate"))
+                       Next
                    End Sub)
     End Sub
 
@@ -239,23 +237,14 @@ Public Class PriorityReportTests
             If i <= 3 Then Adm(few, "P-" & i, Daily(300), components)
             Adm(many, "P-" & i, Daily(300), components)
         Next
-        ' Each page of the purchasing overview: whether one follows, and the page total of its footer (the last page's is reset to 0).
+        ' The pages of the purchasing overview.
         For Each report In {(few, 27, {"False 0"}), (many, 54, {"True 2", "False 0"})}
             WithReport({report.Item1}, Function(w) w.PurchasingOverviewComponentLevelInfoToolStripMenuItem,
                        Sub(w, grid)
                            Assert.Equal(report.Item2, grid.RowCount)
                            Dim viewer = Dialogs().PriorityReportViewer
                            Assert.True(Answering("PrintPreviewDialog", Sub(preview) preview.Close(), AddressOf viewer.PrintPreviewToolStripMenuItem.PerformClick))
-                           Dim total = GetType(PriorityReportViewer).GetField("NumberOfPages", BindingFlags.NonPublic Or BindingFlags.Instance)
-                           Dim calls As New List(Of String)
-                           Dim record As System.Drawing.Printing.PrintPageEventHandler = Sub(s, e) calls.Add(e.HasMorePages & " " & total.GetValue(viewer))
-                           AddHandler viewer.PriorityReportPrintDocument.PrintPage, record
-                           Dim controller As New System.Drawing.Printing.PreviewPrintController
-                           viewer.PriorityReportPrintDocument.PrintController = controller
-                           viewer.PriorityReportPrintDocument.Print()
-                           RemoveHandler viewer.PriorityReportPrintDocument.PrintPage, record
-                           Assert.Equal(report.Item3, calls)
-                           Assert.Equal(calls.Count, controller.GetPreviewPageInfo().Length)
+                           Assert.Equal(report.Item3, PreviewedPages(viewer.PriorityReportPrintDocument, viewer))
                        End Sub)
         Next
     End Sub

@@ -47,6 +47,23 @@ Friend Module Program
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Previews document, printed by owner: each page, whether one follows, and the page total of its footer
+    ''' (owner's NumberOfPages, which the last page resets to 0).
+    ''' </summary>
+    Function PreviewedPages(ByVal document As Drawing.Printing.PrintDocument, ByVal owner As Form) As String()
+        Dim total = owner.GetType().GetField("NumberOfPages", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim calls As New List(Of String)
+        Dim record As Drawing.Printing.PrintPageEventHandler = Sub(s, e) calls.Add(e.HasMorePages & " " & total.GetValue(owner))
+        Dim controller As New Drawing.Printing.PreviewPrintController
+        AddHandler document.PrintPage, record
+        document.PrintController = controller
+        document.Print()
+        RemoveHandler document.PrintPage, record
+        Assert.Equal(calls.Count, controller.GetPreviewPageInfo().Length)
+        Return calls.ToArray()
+    End Function
+
     Function Listed(ByVal w As MainForm) As String()
         Return w.ADMsViewListBox.Items.Cast(Of Object).Select(Function(i) i.ToString()).ToArray()
     End Function
