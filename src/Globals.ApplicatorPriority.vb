@@ -2,10 +2,7 @@ Option Explicit On
 Imports System.Data.OleDb
 
 Partial Module Globals
-#Region "Priority Report Variables / Collections"
-
-#End Region
-#Region "Proc: Priority Report"
+#Region "Priority Report"
     'Proc to evaluate many value for Priority Report based on Current Journal Data
     Public Sub PriorityOrderingAppLevel(ByRef FJD As List(Of Globals.JournalBody), ByRef CutOffNo As String, ByRef HighlightNo As String, _
                                         ByRef IgnoreUsesBelow As String, ByRef ReportType As Globals.ReportType)

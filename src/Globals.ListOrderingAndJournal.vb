@@ -5,7 +5,7 @@ Imports System.Data.OleDb
 Partial Module Globals
 
 
-#Region "Excel Report Visibility Feature"
+#Region "Applicator list ordering"
     ''' <summary>
     ''' Sorts FactoryADMListFromSnapshot in place by the column of the menu item passed in, updates
     ''' the list label and moves the tick image. Later code sees the new order, because the list
@@ -96,7 +96,7 @@ Partial Module Globals
 
 #End Region
 
-#Region "XML Reports"
+#Region "Journal harvest and ordering"
 
     ''' <summary>
     ''' Rebuilds FactoryJournalData, FactoryADMListFromJournal and ConnectedLogsForDailyUsage from

@@ -1,6 +1,4 @@
 Imports FactoryToolingOverview.Globals
-#If CONFIG <> "Prod_Config" Then
-#End If
 Imports System.ComponentModel
 
 Partial Module Globals

@@ -1,10 +1,6 @@
 Imports System.Data.OleDb
 Partial Module Globals
-    'BEGIN Report/Filter
-#Region " Global declarations for Data Source "
-#End Region
-#Region " Global declarations for Snapshot mode "
-#End Region
+
 
     ''' <summary>
     ''' Rebuilds FactoryADMListFromSnapshot from every path in SourcePathsOnLocalHD. The list is

@@ -204,7 +204,7 @@ Partial Module Globals
 
 #End Region
 
-#Region "Temp List from PRy"
+#Region "Temp list for the priority report"
     Public tempHarvestDataOfBothBody As New List(Of PriorityBody)
 #End Region
 

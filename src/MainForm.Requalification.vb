@@ -523,7 +523,7 @@ Partial Public Class MainForm
             If Not RequalificationJournalClicked Then
                 'Whether row selection is for requalification detail
                 ClearHeaders()
-                'Identify headers from correct ADM or meal
+                'Identify headers from correct ADM
                 For ColumnLoop As Integer = 0 To OtherReportDataGridView.ColumnCount - 1
                     Try
                         'Set the RowIndexHeadersSet reference to the index coorrect for the report row in this cycle
