@@ -82,7 +82,7 @@ Partial Module Globals
                 Next
             End If
 
-            If ReportType.NoCR.ReportType.ReplacementOnlny Then
+            If ReportType.NoCR.ReportType.ReplacementOnly Then
                 ReportTypeCyclesString = "ROc"
                 For Each FinalDataBody In CurrentADMUsageList
                     FinalDataBody.CyclesRemaining = FinalDataBody.ReplacementOKFor_app

@@ -124,7 +124,7 @@ Partial Module Globals
                Next
             End If
 
-            If ReportType.NoCR.ReportType.ReplacementOnlny Then
+            If ReportType.NoCR.ReportType.ReplacementOnly Then
                ReportTypeCyclesString = "ROc"
                For Each ADMPrr As PriorityBody In TmpADMPriorityList
 

@@ -531,7 +531,7 @@ Partial Module Globals
 
     End Class
 
-    Public Class ADMcomparerbyEarlyWarningCyclesRemainigThenMasterID_B
+    Public Class ADMcomparerbyEarlyWarningCyclesRemainingThenMasterID_B
         Implements IComparer(Of Globals.PriorityBody)
 
         Public Function Compare(ByVal x As Globals.PriorityBody, ByVal y As Globals.PriorityBody) As Integer Implements System.Collections.Generic.IComparer(Of Globals.PriorityBody).Compare
@@ -562,7 +562,7 @@ Partial Module Globals
 
     End Class
 
-    Public Class ADMcomparerbyEarlyWarningDaysRemainigThenMasterID_B
+    Public Class ADMcomparerbyEarlyWarningDaysRemainingThenMasterID_B
         Implements IComparer(Of Globals.PriorityBody)
 
         Public Function Compare(ByVal x As Globals.PriorityBody, ByVal y As Globals.PriorityBody) As Integer Implements System.Collections.Generic.IComparer(Of Globals.PriorityBody).Compare
@@ -805,7 +805,7 @@ Partial Module Globals
             ''' </summary>
             Public Class Type
                 Public InspectionOnly As Boolean = False
-                Public ReplacementOnlny As Boolean = False
+                Public ReplacementOnly As Boolean = False
                 Public RequalificationOnly As Boolean = False
                 Public InspectionANDReplacement As Boolean = False
                 Public InspectionAndRequalification As Boolean = False

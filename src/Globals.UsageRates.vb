@@ -67,7 +67,7 @@ Partial Module Globals
 
     End Sub
 
-    Public Function ReplacedComponentCalculation(ByVal JournalData As List(Of JournalBody), ByVal ComopnentName As String) As Long
+    Public Function ReplacedComponentCalculation(ByVal JournalData As List(Of JournalBody), ByVal ComponentName As String) As Long
         Dim Replaced As Long
 
         ' Any exception ends the loop, and the count reached so far is returned.
@@ -78,7 +78,7 @@ Partial Module Globals
                 ' OADate counts days, so this keeps entries from the last 365 days up to now.
                 If (entry.TimeStamp.ToOADate >= DateTime.Now.ToOADate - 365) Then
                     ' The component name is compared with ComponentID.
-                    If (entry.ComponentID = ComopnentName) Then
+                    If (entry.ComponentID = ComponentName) Then
                         ' With no wildcard, Like matches only Fields whose first eight characters
                         ' equal "Replaced" under the file's Option Compare setting.
                         If (Left(entry.Field, 8) Like "Replaced") Then
@@ -149,7 +149,7 @@ Partial Module Globals
                 If Not (ADM_Prev_MasterID Is Nothing) Then
 
                     If (ADM.MasterID = ADM_Prev_Body.MasterID) Then
-                        Dim CutOffDaysTotall As Long = Math.Round(DateTime.Now.ToOADate())
+                        Dim TodayOADate As Long = Math.Round(DateTime.Now.ToOADate())
                         ' A box without a number falls back to 1095 days. The cutoff is today's
                         ' rounded OADate minus these days, so only intervals ending inside that
                         ' window count.
@@ -158,7 +158,7 @@ Partial Module Globals
                         Else
                             CutOffDaysVal = CLng(PriorityReportSettings.CutOffDaysBox.Text)
                         End If
-                        Dim CutOffDaysTotal As Long = CutOffDaysTotall - CutOffDaysVal
+                        Dim CutOffDaysTotal As Long = TodayOADate - CutOffDaysVal
                         If Not IsNumeric(PriorityReportSettings.CutOffCyclesBox.Text) Then
                             CutOffCyclesVal = 1
                         Else

@@ -37,12 +37,12 @@ Partial Module Globals
         ' The difference is 0 for even rows and 0.5 for odd positive rows. For example, row 5
         ' gives 2.5 - 2 = 0.5. For negative odd rows it is -0.5, so neither branch matches and the
         ' default Color is returned.
-        Dim dummy As Double = (RowNumber / 2) - RowNumber \ 2
+        Dim HalfRemainder As Double = (RowNumber / 2) - RowNumber \ 2
         Dim changecolour As Color
-        If dummy = 0 Then
+        If HalfRemainder = 0 Then
             changecolour = Color.LemonChiffon
         End If
-        If dummy = 0.5 Then
+        If HalfRemainder = 0.5 Then
             changecolour = Color.LightBlue
         End If
         Return changecolour
@@ -64,23 +64,21 @@ Partial Module Globals
         ' settings.
         My.Settings.Reload()
         Dim Enumeration As System.Collections.Specialized.StringEnumerator
-        Dim checker As Boolean
-        Dim sourcen As String
+        Dim SourcePath As String
         Dim onlyname As String
 
         If Not My.Settings.DataPaths Is Nothing Then
             SourcePaths.Clear()
             Enumeration = My.Settings.DataPaths.GetEnumerator
             While Enumeration.MoveNext
-                sourcen = Enumeration.Current
+                SourcePath = Enumeration.Current
                 Try
                     ' Flattens the full path into one file name in the application folder, for
                     ' example C:\Data\a.mdb becomes C$Data$a.mdb, and /data/a.mdb becomes $data$a.mdb.
-                    onlyname = sourcen.Replace(":\", "$")
+                    onlyname = SourcePath.Replace(":\", "$")
                     onlyname = onlyname.Replace("\", "$")
                     onlyname = onlyname.Replace("/", "$")
-                    checker = My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\" & onlyname)
-                    If checker = True Then
+                    If My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\" & onlyname) Then
                         ' A stale copy is deleted first because CopyFile without overwrite throws
                         ' when the target exists. If the delete fails, the copy fails too and the
                         ' path is treated as unreachable.
@@ -91,14 +89,14 @@ Partial Module Globals
                         End Try
                     End If
                     Try
-                        My.Computer.FileSystem.CopyFile(sourcen, My.Application.Info.DirectoryPath & "\" & onlyname)
+                        My.Computer.FileSystem.CopyFile(SourcePath, My.Application.Info.DirectoryPath & "\" & onlyname)
                         ' The local and source paths are added together, only after a successful
                         ' copy, so both lists keep the same order and index.
                         SourcePathsOnLocalHD.Add(My.Application.Info.DirectoryPath & "\" & onlyname)
-                        SourcePaths.Add(sourcen)
+                        SourcePaths.Add(SourcePath)
                     Catch ex As Exception
-                        MsgBox("The FTO Software could not connect to: '" & sourcen & "' file. This database file will be excluded from the Data Sources List.", MsgBoxStyle.Exclamation, "File could not be find")
-                        CollectAllUnlinkedDBs(sourcen)
+                        MsgBox("The FTO Software could not connect to: '" & SourcePath & "' file. This database file will be excluded from the Data Sources List.", MsgBoxStyle.Exclamation, "File could not be find")
+                        CollectAllUnlinkedDBs(SourcePath)
                     End Try
                 Catch ex As Exception
 
@@ -142,8 +140,8 @@ Partial Module Globals
         If Not My.Settings.DataPaths Is Nothing Then
             My.Settings.DataPaths.Clear()
         End If
-        For Each sourcen As String In SourcePaths
-            My.Settings.DataPaths.Add(sourcen)
+        For Each SourcePath As String In SourcePaths
+            My.Settings.DataPaths.Add(SourcePath)
         Next
         My.Settings.Save()
         Cursor.Current = Cursors.Default

@@ -32,7 +32,7 @@ Partial Class MainForm
     Friend WithEvents ATprimLabel As System.Windows.Forms.Label
     Friend WithEvents ATLabel As System.Windows.Forms.Label
     Friend WithEvents MainOpLabel As System.Windows.Forms.Label
-    Friend WithEvents SecoundOpLabel As System.Windows.Forms.Label
+    Friend WithEvents SecondOpLabel As System.Windows.Forms.Label
     Friend WithEvents ShoppingListToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ADMDetailsGroupBox As System.Windows.Forms.GroupBox
     Friend WithEvents AdditionalIDTextBox2 As System.Windows.Forms.TextBox

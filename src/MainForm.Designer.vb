@@ -9,9 +9,9 @@ Partial Class MainForm
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(MainForm))
         Me.MainMenu = New System.Windows.Forms.MenuStrip()
-        Me.SeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SetupToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ConnectToToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ReconectDataSourcesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ReconnectDataSourcesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.LocationPicturesFolderToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.LanguageToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.EnglishLanguageToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -101,7 +101,7 @@ Partial Class MainForm
         Me.MainOperatorNameTextBox = New System.Windows.Forms.TextBox()
         Me.MainOpLabel = New System.Windows.Forms.Label()
         Me.OperatorOneNameTextBox = New System.Windows.Forms.TextBox()
-        Me.SecoundOpLabel = New System.Windows.Forms.Label()
+        Me.SecondOpLabel = New System.Windows.Forms.Label()
         Me.OperatorTwoNameTextBox = New System.Windows.Forms.TextBox()
         Me.ATLabel = New System.Windows.Forms.Label()
         Me.MainEngineerTimeStampTextBox = New System.Windows.Forms.TextBox()
@@ -150,19 +150,19 @@ Partial Class MainForm
         '
         'MainMenu
         '
-        Me.MainMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SeToolStripMenuItem, Me.ViewToolStripMenuItem, Me.HideSettingsToolStripMenuItem, Me.HelpToolStripMenuItem})
+        Me.MainMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SetupToolStripMenuItem, Me.ViewToolStripMenuItem, Me.HideSettingsToolStripMenuItem, Me.HelpToolStripMenuItem})
         Me.MainMenu.Location = New System.Drawing.Point(0, 0)
         Me.MainMenu.Name = "MainMenu"
         Me.MainMenu.Size = New System.Drawing.Size(1100, 24)
         Me.MainMenu.TabIndex = 0
         Me.MainMenu.Text = "MenuStrip1"
         '
-        'SeToolStripMenuItem
+        'SetupToolStripMenuItem
         '
-        Me.SeToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ConnectToToolStripMenuItem, Me.ReconectDataSourcesToolStripMenuItem, Me.LocationPicturesFolderToolStripMenuItem, Me.LanguageToolStripMenuItem})
-        Me.SeToolStripMenuItem.Name = "SeToolStripMenuItem"
-        Me.SeToolStripMenuItem.Size = New System.Drawing.Size(49, 20)
-        Me.SeToolStripMenuItem.Text = "Setup"
+        Me.SetupToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ConnectToToolStripMenuItem, Me.ReconnectDataSourcesToolStripMenuItem, Me.LocationPicturesFolderToolStripMenuItem, Me.LanguageToolStripMenuItem})
+        Me.SetupToolStripMenuItem.Name = "SetupToolStripMenuItem"
+        Me.SetupToolStripMenuItem.Size = New System.Drawing.Size(49, 20)
+        Me.SetupToolStripMenuItem.Text = "Setup"
         '
         'ConnectToToolStripMenuItem
         '
@@ -170,11 +170,11 @@ Partial Class MainForm
         Me.ConnectToToolStripMenuItem.Size = New System.Drawing.Size(222, 22)
         Me.ConnectToToolStripMenuItem.Text = "Data Sources..."
         '
-        'ReconectDataSourcesToolStripMenuItem
+        'ReconnectDataSourcesToolStripMenuItem
         '
-        Me.ReconectDataSourcesToolStripMenuItem.Name = "ReconectDataSourcesToolStripMenuItem"
-        Me.ReconectDataSourcesToolStripMenuItem.Size = New System.Drawing.Size(222, 22)
-        Me.ReconectDataSourcesToolStripMenuItem.Text = "Reconnect Data Sources"
+        Me.ReconnectDataSourcesToolStripMenuItem.Name = "ReconnectDataSourcesToolStripMenuItem"
+        Me.ReconnectDataSourcesToolStripMenuItem.Size = New System.Drawing.Size(222, 22)
+        Me.ReconnectDataSourcesToolStripMenuItem.Text = "Reconnect Data Sources"
         '
         'LocationPicturesFolderToolStripMenuItem
         '
@@ -889,7 +889,7 @@ Partial Class MainForm
         Me.OperatorDetailsGroupBox.Controls.Add(Me.OperatorOneNameTextBox)
         Me.OperatorDetailsGroupBox.Controls.Add(Me.MainOpLabel)
         Me.OperatorDetailsGroupBox.Controls.Add(Me.OperatorTwoNameTextBox)
-        Me.OperatorDetailsGroupBox.Controls.Add(Me.SecoundOpLabel)
+        Me.OperatorDetailsGroupBox.Controls.Add(Me.SecondOpLabel)
         Me.OperatorDetailsGroupBox.Controls.Add(Me.MainEngineerTimeStampTextBox)
         Me.OperatorDetailsGroupBox.Controls.Add(Me.ATLabel)
         Me.OperatorDetailsGroupBox.Controls.Add(Me.OperatorTimeStampTextBox)
@@ -946,14 +946,14 @@ Partial Class MainForm
         Me.OperatorTwoNameTextBox.Size = New System.Drawing.Size(172, 20)
         Me.OperatorTwoNameTextBox.TabIndex = 5
         '
-        'SecoundOpLabel
+        'SecondOpLabel
         '
-        Me.SecoundOpLabel.AutoSize = True
-        Me.SecoundOpLabel.Location = New System.Drawing.Point(6, 73)
-        Me.SecoundOpLabel.Name = "SecoundOpLabel"
-        Me.SecoundOpLabel.Size = New System.Drawing.Size(95, 13)
-        Me.SecoundOpLabel.TabIndex = 4
-        Me.SecoundOpLabel.Text = "Second Operator"
+        Me.SecondOpLabel.AutoSize = True
+        Me.SecondOpLabel.Location = New System.Drawing.Point(6, 73)
+        Me.SecondOpLabel.Name = "SecondOpLabel"
+        Me.SecondOpLabel.Size = New System.Drawing.Size(95, 13)
+        Me.SecondOpLabel.TabIndex = 4
+        Me.SecondOpLabel.Text = "Second Operator"
         '
         'MainEngineerTimeStampTextBox
         '
@@ -1197,7 +1197,7 @@ Partial Class MainForm
 
     End Sub
     Friend WithEvents MainMenu As System.Windows.Forms.MenuStrip
-    Friend WithEvents SeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SetupToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ConnectToToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ViewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ADMListLabel As System.Windows.Forms.Label
@@ -1233,7 +1233,7 @@ Partial Class MainForm
     Friend WithEvents PrintToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PrintPreviewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents OtherReportPrintDocument As System.Drawing.Printing.PrintDocument
-    Friend WithEvents ReconectDataSourcesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReconnectDataSourcesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ReportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents EngineeringOverviewApplicatorLevelInfoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PurchasingOverviewComponentLevelInfoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

@@ -143,7 +143,7 @@ Partial Public Class MainForm
         Dim myColor As Color = Color.Black
 
         RTFString = PriorityReportViewer.RTFHeader(TranslateInfoText("Report generated using data collected by ADM Software"))
-        RTFString += PriorityReportViewer.BackGate
+        RTFString += PriorityReportViewer.DisclaimerText
         Try
             For ColumnsNum = 0 To OtherReportDataGridView.Columns.Count - 1
                 lvwColumnHeader.Add(OtherReportDataGridView.Columns(ColumnsNum).Name)
@@ -239,7 +239,7 @@ Partial Public Class MainForm
         KeyWindow.ShowDialog()
     End Sub
 
-    Public Sub VisualizateTheLocation(ByRef LastKnownLocation As String)
+    Public Sub VisualizeTheLocation(ByRef LastKnownLocation As String)
 
         Dim imageExists As Boolean
         Dim sValue As String = Nothing

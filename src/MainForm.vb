@@ -124,7 +124,7 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    Private Sub ReconectDataSourcesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReconectDataSourcesToolStripMenuItem.Click
+    Private Sub ReconnectDataSourcesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReconnectDataSourcesToolStripMenuItem.Click
         LoadSourcePaths()
         GenerateReportOtherThanPriority(ADMasterIDToolStripMenuItem)
     End Sub
@@ -228,7 +228,7 @@ Partial Public Class MainForm
                 OtherReportDataGridView.Rows(Row).DefaultCellStyle.ForeColor = Color.Black
             End If
         Next
-        VisualizateTheLocation(ADM.LastKnownLocation)
+        VisualizeTheLocation(ADM.LastKnownLocation)
         If ADM.SIDstring.EndsWith("06") Then ElementPictureBox.Image = My.Resources.eTag_Image
         If ADM.SIDstring.EndsWith("1D") Then ElementPictureBox.Image = My.Resources.ADM_Image
     End Sub
@@ -405,7 +405,7 @@ Partial Public Class MainForm
             PriorityReportViewer.Close()
             Exit Sub
         End If
-        EngineeringReport = sender Is EngineeringOverviewApplicatorLevelInfoToolStripMenuItem Or sender Is PriorityReportViewer.EngineringReportViewToolStripMenuItem
+        EngineeringReport = sender Is EngineeringOverviewApplicatorLevelInfoToolStripMenuItem Or sender Is PriorityReportViewer.EngineeringReportViewToolStripMenuItem
         PurchasingReport = Not EngineeringReport
         PriorityReportSettings.GroupComponentsCheckBox.Checked = sender Is ShoppingListToolStripMenuItem Or sender Is PriorityReportViewer.ShoppingListToolStripMenuItem
         Me.Hide()
@@ -414,7 +414,7 @@ Partial Public Class MainForm
         PriorityReportSettings.PreselectRadioButtons()
         ' The stored choices above are the component level's: the shopping list takes its own again.
         If PriorityReportSettings.GroupComponentsCheckBox.Checked Then PriorityReportSettings.PreselectRadioButtonsForGroupedComponents()
-        PriorityReportSettings.TrigerPriorityReportGenerator()
+        PriorityReportSettings.TriggerPriorityReportGenerator()
     End Sub
 
 #End Region

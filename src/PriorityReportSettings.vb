@@ -6,10 +6,10 @@ Public Class PriorityReportSettings
     Public OrderedBy As String = "<unspecified>"
 
     Private Sub Update_Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Update_Btn.Click
-        TrigerPriorityReportGenerator()
+        TriggerPriorityReportGenerator()
     End Sub
 
-    Sub TrigerPriorityReportGenerator()
+    Sub TriggerPriorityReportGenerator()
         ' ClickEventsDisabled stays True while the report is built and is cleared only after the
         ' settings are saved.
         ClickEventsDisabled = True
@@ -150,7 +150,7 @@ Public Class PriorityReportSettings
             ' Same scheme for three boxes: seven flags, at most one True, and none when all three
             ' are unticked.
             GetTypeOfReport.NoCR.ReportType.InspectionOnly = CheckBoxCyclesTillInspection.Checked And Not CheckBoxCyclesTillReplacement.Checked And Not CheckBoxCyclesTillRequalification.Checked
-            GetTypeOfReport.NoCR.ReportType.ReplacementOnlny = Not CheckBoxCyclesTillInspection.Checked And CheckBoxCyclesTillReplacement.Checked And Not CheckBoxCyclesTillRequalification.Checked
+            GetTypeOfReport.NoCR.ReportType.ReplacementOnly = Not CheckBoxCyclesTillInspection.Checked And CheckBoxCyclesTillReplacement.Checked And Not CheckBoxCyclesTillRequalification.Checked
             GetTypeOfReport.NoCR.ReportType.RequalificationOnly = Not CheckBoxCyclesTillInspection.Checked And Not CheckBoxCyclesTillReplacement.Checked And CheckBoxCyclesTillRequalification.Checked
 
             GetTypeOfReport.NoCR.ReportType.InspectionANDReplacement = CheckBoxCyclesTillInspection.Checked And CheckBoxCyclesTillReplacement.Checked And Not CheckBoxCyclesTillRequalification.Checked
@@ -537,7 +537,7 @@ Public Class PriorityReportSettings
         RadioCutOffCycles.Enabled = True
     End Sub
 
-    Private Sub RadioExpW_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RadioExpMovAve.CheckedChanged
+    Private Sub RadioExpMovAve_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RadioExpMovAve.CheckedChanged
         RadioCutOffCycles.Enabled = True
     End Sub
 
@@ -617,7 +617,7 @@ Public Class PriorityReportSettings
             PriorityReportViewer.Text = MainForm.TranslateInfoText("Component Level Report")
             ' The blanket enabling runs first so that PreselectRadioButtons can then disable what
             ' its own rules require, such as CheckCompID and the rate group.
-            AntyGroupCheckBox()
+            AntiGroupCheckBox()
             PreselectRadioButtons()
             Me.Update()
         End If
@@ -706,7 +706,7 @@ Public Class PriorityReportSettings
     ''' Re-enables what grouped mode disabled but leaves checked states as they are;
     ''' PreselectRadioButtons restores those afterwards.
     ''' </summary>
-    Sub AntyGroupCheckBox()
+    Sub AntiGroupCheckBox()
         CheckAppID.Enabled = True
         CheckBoxCycleLimitedRequ.Enabled = True
         CheckBoxCyclesTillInspection.Enabled = True

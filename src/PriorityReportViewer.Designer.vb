@@ -33,9 +33,9 @@ Partial Class PriorityReportViewer
         Me.PrintPreviewToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ExitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HideSettingsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.SwichToToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SwitchToToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MainReportViewToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.EngineringReportViewToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.EngineeringReportViewToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.PurchasingReportViewToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ShoppingListToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ReportSaveDialog = New System.Windows.Forms.SaveFileDialog()
@@ -75,7 +75,7 @@ Partial Class PriorityReportViewer
         'PriorityReportMenuStrip
         '
         Me.PriorityReportMenuStrip.AccessibleRole = System.Windows.Forms.AccessibleRole.None
-        Me.PriorityReportMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.HideSettingsToolStripMenuItem, Me.SwichToToolStripMenuItem})
+        Me.PriorityReportMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.HideSettingsToolStripMenuItem, Me.SwitchToToolStripMenuItem})
         Me.PriorityReportMenuStrip.Location = New System.Drawing.Point(0, 0)
         Me.PriorityReportMenuStrip.Name = "PriorityReportMenuStrip"
         Me.PriorityReportMenuStrip.Size = New System.Drawing.Size(1171, 24)
@@ -126,12 +126,12 @@ Partial Class PriorityReportViewer
         Me.HideSettingsToolStripMenuItem.Size = New System.Drawing.Size(82, 20)
         Me.HideSettingsToolStripMenuItem.Text = "Hide Settings"
         '
-        'SwichToToolStripMenuItem
+        'SwitchToToolStripMenuItem
         '
-        Me.SwichToToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MainReportViewToolStripMenuItem, Me.EngineringReportViewToolStripMenuItem, Me.PurchasingReportViewToolStripMenuItem, Me.ShoppingListToolStripMenuItem})
-        Me.SwichToToolStripMenuItem.Name = "SwichToToolStripMenuItem"
-        Me.SwichToToolStripMenuItem.Size = New System.Drawing.Size(59, 20)
-        Me.SwichToToolStripMenuItem.Text = "Swich to"
+        Me.SwitchToToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MainReportViewToolStripMenuItem, Me.EngineeringReportViewToolStripMenuItem, Me.PurchasingReportViewToolStripMenuItem, Me.ShoppingListToolStripMenuItem})
+        Me.SwitchToToolStripMenuItem.Name = "SwitchToToolStripMenuItem"
+        Me.SwitchToToolStripMenuItem.Size = New System.Drawing.Size(59, 20)
+        Me.SwitchToToolStripMenuItem.Text = "Swich to"
         '
         'MainReportViewToolStripMenuItem
         '
@@ -140,12 +140,12 @@ Partial Class PriorityReportViewer
         Me.MainReportViewToolStripMenuItem.Size = New System.Drawing.Size(177, 22)
         Me.MainReportViewToolStripMenuItem.Text = "Main View Window"
         '
-        'EngineringReportViewToolStripMenuItem
+        'EngineeringReportViewToolStripMenuItem
         '
-        Me.EngineringReportViewToolStripMenuItem.Image = CType(resources.GetObject("EngineringReportViewToolStripMenuItem.Image"), System.Drawing.Image)
-        Me.EngineringReportViewToolStripMenuItem.Name = "EngineringReportViewToolStripMenuItem"
-        Me.EngineringReportViewToolStripMenuItem.Size = New System.Drawing.Size(177, 22)
-        Me.EngineringReportViewToolStripMenuItem.Text = "Engineering Report"
+        Me.EngineeringReportViewToolStripMenuItem.Image = CType(resources.GetObject("EngineeringReportViewToolStripMenuItem.Image"), System.Drawing.Image)
+        Me.EngineeringReportViewToolStripMenuItem.Name = "EngineeringReportViewToolStripMenuItem"
+        Me.EngineeringReportViewToolStripMenuItem.Size = New System.Drawing.Size(177, 22)
+        Me.EngineeringReportViewToolStripMenuItem.Text = "Engineering Report"
         '
         'PurchasingReportViewToolStripMenuItem
         '
@@ -231,8 +231,8 @@ Partial Class PriorityReportViewer
     Friend WithEvents ReportPrintPreviewDialog As System.Windows.Forms.PrintPreviewDialog
     Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents HideSettingsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents SwichToToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents EngineringReportViewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SwitchToToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EngineeringReportViewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PurchasingReportViewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MainReportViewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents HelpProvider4 As System.Windows.Forms.HelpProvider

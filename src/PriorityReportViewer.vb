@@ -4,7 +4,7 @@ Public Class PriorityReportViewer
     ''' <summary>
     ''' Appended raw into the RTF, so it must stay valid RTF and end with its own \line\par.
     ''' </summary>
-    Public BackGate As String = "This report is provided for illustration purposes only \line\par"
+    Public DisclaimerText As String = "This report is provided for illustration purposes only \line\par"
 
     Public Property DataSource() As Object
         Get
@@ -215,7 +215,7 @@ AllDone:
         Dim TextColor As Color = Color.Black
         RTFString = RTFHeader("Engineering Report (Applicator Level Report)")
         RTFString &= "Using data collected by ADM software \par "
-        RTFString &= BackGate
+        RTFString &= DisclaimerText
         Try
             For x As Integer = 0 To PriorityReportDataGridView.Columns.Count - 1
                 HeaderValue.Add(PriorityReportDataGridView.Columns(x).Name)
@@ -399,7 +399,7 @@ AllDone:
                 Dim Brush As New SolidBrush(Box.Style.BackColor)
                 Dim brushColor As New SolidBrush(Row.DefaultCellStyle.ForeColor)
                 Dim LeftHeaderEdge As Single = e.MarginBounds.Left
-                Dim headerHeigth As Single = 0
+                Dim headerHeight As Single = 0
                 ' The column header is drawn once per page, inside the first cell of the first
                 ' row, using that row's cell widths and heights. Heading is cleared after the
                 ' first cell.
@@ -430,10 +430,10 @@ AllDone:
                         LeftHeaderEdge += HeaderRecRect.Width
                         ' MaxCellHeight is still 0 here, so the header band takes the height of
                         ' the last header cell.
-                        headerHeigth = Math.Max(MaxCellHeight, HeaderRecRect.Height)
+                        headerHeight = Math.Max(MaxCellHeight, HeaderRecRect.Height)
                         iCounter += 1
                     Next
-                    sngTop += headerHeigth
+                    sngTop += headerHeight
                 End If
                 If Not Overflow Then
                     DefaultWidth = Box.Size.Width
@@ -561,7 +561,7 @@ AllDone:
     ''' <summary>
     ''' The grid is emptied before MainForm switches to another view.
     ''' </summary>
-    Private Sub EngineeringReportViewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EngineringReportViewToolStripMenuItem.Click
+    Private Sub EngineeringReportViewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EngineeringReportViewToolStripMenuItem.Click
         PriorityReportDataGridView.SelectAll()
         PriorityReportDataGridView.Rows.Clear()
 

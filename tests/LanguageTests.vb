@@ -34,7 +34,7 @@ Public Class LanguageTests
     End Sub
 
     Private Shared Function Texts(ByVal w As MainForm) As String()
-        Return {w.SeToolStripMenuItem.Text, w.MIDLabel.Text, w.TranslateInfoText("Applicator Locator"), w.MCLabel.Text}
+        Return {w.SetupToolStripMenuItem.Text, w.MIDLabel.Text, w.TranslateInfoText("Applicator Locator"), w.MCLabel.Text}
     End Function
 
     ''' <summary>Answers the open dialog of Browse... with file (Mono's dialog: its editable box and Open).</summary>

@@ -73,7 +73,7 @@ Public Class MainWindowTests
         WithMainWindow("", {a, b}, Sub(w)
                                        w.ADMsViewListBox.SelectedIndex = 2
                                        File.Delete(b.Path)
-                                       Assert.Single(MessageBoxes(AddressOf w.ReconectDataSourcesToolStripMenuItem.PerformClick))
+                                       Assert.Single(MessageBoxes(AddressOf w.ReconnectDataSourcesToolStripMenuItem.PerformClick))
                                        Assert.Equal({"M-1", "M-2"}, Listed(w))
                                        Assert.Equal(0, w.ADMsViewListBox.SelectedIndex)
                                        Assert.Equal("M-1", w.MasterIDTextBox.Text)
@@ -128,7 +128,7 @@ Public Class MainWindowTests
         WithMainWindow("", {db}, Sub(w)
                                      db.Tool("S-2", "M-2", "Line 2", 2)
                                      ' The copy of the first load is replaced, not refused.
-                                     Assert.Empty(MessageBoxes(AddressOf w.ReconectDataSourcesToolStripMenuItem.PerformClick))
+                                     Assert.Empty(MessageBoxes(AddressOf w.ReconnectDataSourcesToolStripMenuItem.PerformClick))
                                      Assert.Equal({"M-1", "M-2"}, Listed(w))
                                      Assert.Equal({db.Path}, Settings.DataPaths.Cast(Of String))
                                  End Sub)
