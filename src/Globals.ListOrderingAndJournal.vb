@@ -13,7 +13,6 @@ Partial Module Globals
     ''' </summary>
     Public Sub OrderADMListBy_S(ByRef SelectedOption As Object, ByRef ServiceReportSettings As ReportType)
         ClearTickBoxes()
-        '' ##### COMMON to both EXCEL and PRINTED Views ##########
         If SelectedOption Is MainForm.ADMasterIDToolStripMenuItem Or SelectedOption Is PriorityReportViewer.MainReportViewToolStripMenuItem Then
             Try
                 Dim ADMcomparerbyMasterID_S As New ADMcomparerbyMasterID_S
@@ -39,7 +38,6 @@ Partial Module Globals
             End If
         End If
 
-        '' ##### VISUAL BASIC VIEW ##########
         If SelectedOption Is MainForm.ADMasterCountToolStripMenuItem Then 'If user clicks on ADMaster count
             Dim ADMcomparerbyMasterCount_S As New ADMcomparerbyMasterCount_S
             FactoryADMListFromSnapshot.Sort(ADMcomparerbyMasterCount_S)
@@ -85,7 +83,6 @@ Partial Module Globals
 
         If SelectedOption Is MainForm.ReportToolStripMenuItem Then 'If user clicks on Daily Report
             'Something for Daily/Summary report
-            tempADMListFromSnapshot = Nothing
             ' Both variables now point to the same list object, not a copy. Any later sort of
             ' FactoryADMListFromSnapshot also reorders tempADMListFromSnapshot.
             tempADMListFromSnapshot = FactoryADMListFromSnapshot
@@ -264,16 +261,16 @@ Partial Module Globals
     ''' keeps one entry per MasterID. Results are appended to FactoryADMListFromJournal, which is
     ''' not cleared here. Text that is not a number, such as a blank, turns either limit off.
     ''' </summary>
-    Public Sub HistoryAndConnectionLogOrdering(ByRef FJD As List(Of JournalBody), ByRef CutOffNo As String, ByRef HighlightNo As String)
+    Public Sub HistoryAndConnectionLogOrdering(ByRef JournalRows As List(Of JournalBody), ByRef CutOffNo As String, ByRef HighlightNo As String)
         Dim tempFactoryADMListFromJournal As New List(Of JournalBody)
 
-        Dim ADMASTERListTemp_Object5 As JournalBody = Nothing
+        Dim LastADM As JournalBody = Nothing
 
-        For Each ADM In FJD
+        For Each ADM In JournalRows
             ADM.ToOld = False
             If IsNumeric(HighlightNo) Then
                 ' CLng rounds ("2.5" is stored as 2) while the comparison below uses the exact
-                ' CDbl value. If FJD is empty, neither setting is updated, but Save still runs.
+                ' CDbl value. If JournalRows is empty, neither setting is updated, but Save still runs.
                 My.Settings.HighlightHistoryDataOlderThan_Days = CLng(HighlightNo)
                 ' Today.ToOADate is midnight. With today at 45000 and HighlightNo "30", only
                 ' stamps below 44970 are flagged. A stamp from 30 days ago at 10:00 (44970.42) is
@@ -304,15 +301,15 @@ Partial Module Globals
             ' not become the previous entry.
             If Not (ADM.MasterID = " " Or ADM.MasterID = "") Then
                 If Not (ADM.SIDstring = " " Or ADM.SIDstring = "") Then
-                    If ADMASTERListTemp_Object5 IsNot Nothing Then
-                        If ADM.MasterID <> ADMASTERListTemp_Object5.MasterID Then
+                    If LastADM IsNot Nothing Then
+                        If ADM.MasterID <> LastADM.MasterID Then
                             FactoryADMListFromJournal.Add(ADM)
                         End If
                     Else
                         FactoryADMListFromJournal.Add(ADM)
                     End If
                     ' Only entries that passed the blank checks are remembered for comparison.
-                    ADMASTERListTemp_Object5 = ADM
+                    LastADM = ADM
                 End If
             End If
         Next
@@ -323,11 +320,11 @@ Partial Module Globals
     ''' Same rules as HistoryAndConnectionLogOrdering. It also skips the master ID "InitialValue"
     ''' and appends to RequalificationADMListFromJournal, which is not cleared here.
     ''' </summary>
-    Public Sub RequalificationLogOrdering(ByRef FJD As List(Of RequalBody), ByRef CutOffNo As String, ByRef HighlightNo As String)
+    Public Sub RequalificationLogOrdering(ByRef RequalRows As List(Of RequalBody), ByRef CutOffNo As String, ByRef HighlightNo As String)
         Dim tempRequalificationADMListFromJournal As New List(Of RequalBody)
-        Dim REQUALListTemp_Object5 As RequalBody = Nothing
+        Dim LastRequal As RequalBody = Nothing
 
-        For Each Requal In FJD
+        For Each Requal In RequalRows
             Requal.ToOld = False
             If IsNumeric(HighlightNo) Then
                 My.Settings.HighlightHistoryDataOlderThan_Days = CLng(HighlightNo)
@@ -344,20 +341,19 @@ Partial Module Globals
                 End If
             End If
         Next
-        Dim REQUALMcomparerbyMasterID_R As New ADMcomparerbyMasterID_R
-        tempRequalificationADMListFromJournal.Sort(REQUALMcomparerbyMasterID_R)
+        tempRequalificationADMListFromJournal.Sort(New ADMcomparerbyMasterID_R)
 
         For Each Requal In tempRequalificationADMListFromJournal
             If Not (Requal.MasterID = " " Or Requal.MasterID = "" Or Requal.MasterID = "InitialValue") Then
                 If Not (Requal.SIDstring = " " Or Requal.SIDstring = "") Then
-                    If REQUALListTemp_Object5 IsNot Nothing Then
-                        If Requal.MasterID <> REQUALListTemp_Object5.MasterID Then
+                    If LastRequal IsNot Nothing Then
+                        If Requal.MasterID <> LastRequal.MasterID Then
                             RequalificationADMListFromJournal.Add(Requal)
                         End If
                     Else
                         RequalificationADMListFromJournal.Add(Requal)
                     End If
-                    REQUALListTemp_Object5 = Requal
+                    LastRequal = Requal
                 End If
             End If
 

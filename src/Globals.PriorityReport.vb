@@ -25,7 +25,6 @@ Partial Module Globals
         ' Records the settings as one line with fixed suffixes in a fixed order: H, CC, CD, then
         ' IDC. For example, a highlight of 30 days, 500 cut-off cycles and 14 cut-off days gives
         ' "30H, 500CC, 14CD, " followed by the LastMasterIDChange value and "IDC".
-        PrioritySettingsString = ""
         PrioritySettingsString = ServiceReportSettings.HighlightDataOlderThanDays & "H, "
         PrioritySettingsString = PrioritySettingsString & ServiceReportSettings.NoDR.CalculationRate.IgnoreUsesBelow & "CC, "
         PrioritySettingsString = PrioritySettingsString & ServiceReportSettings.NoDR.CalculationRate.IgnoreDataOlderThan & "CD, "

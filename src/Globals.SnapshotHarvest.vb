@@ -12,22 +12,20 @@ Partial Module Globals
         ' Reloads the persisted settings, which discards any setting changes made in memory but
         ' not saved.
         My.Settings.Reload()
-        Dim Last_S As ADMcomparerbySIDthenTime_S
         ' DbSID starts as Nothing so the first old-layout row starts a record without adding an
         ' empty one to ADMList.
         Dim DbSID As String = Nothing 'flag used to detect a change in the SID 
         Dim record As New SnapshotBody
-        Dim RTT As OleDbDataReader
+        Dim Reader As OleDbDataReader
 
         Dim ADMList As New List(Of SnapshotBody)
-        ADMList.Clear()
         ' FactoryADMListFromSnapshot must already exist, because calling Clear on Nothing throws.
         FactoryADMListFromSnapshot.Clear()
         InconsistentTimestamp = False
         WrongDBVersion = False
-        For Each ADmbpath In SourcePathsOnLocalHD
+        For Each AdmDbPath In SourcePathsOnLocalHD
             ' The Jet 4.0 OLE DB provider opens .mdb files only from a 32-bit process.
-            Dim connString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ADmbpath & "; Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
+            Dim connString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & AdmDbPath & "; Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
             Dim connection As New OleDbConnection(connString)
             Dim command As New OleDbCommand
             command.CommandType = CommandType.Text
@@ -37,14 +35,14 @@ Partial Module Globals
             Try
                 connection.Open()
                 command.CommandText = "SELECT * FROM State"
-                RTT = command.ExecuteReader
-                If RTT.HasRows Then
+                Reader = command.ExecuteReader
+                If Reader.HasRows Then
 
                     ' The State table is read as name/value pairs, with the key in column 0 and
                     ' the value in column 1.
-                    Dim Dbfields(RTT.FieldCount - 1) As Object
-                    Do While RTT.Read
-                        RTT.GetValues(Dbfields)
+                    Dim Dbfields(Reader.FieldCount - 1) As Object
+                    Do While Reader.Read
+                        Reader.GetValues(Dbfields)
                         Select Case Dbfields(0)
                             Case "CellName"
                                 If Not IsDBNull(Dbfields(1)) Then CellName = Dbfields(1)
@@ -57,7 +55,7 @@ Partial Module Globals
                         End Select
                     Loop
                 End If
-                RTT.Close()
+                Reader.Close()
             Catch ex As Exception
                 'possibly error reading records
             End Try
@@ -67,7 +65,7 @@ Partial Module Globals
             ' layout. If the State read failed or had no DBVersion row, the version stays
             ' "<undefined>" and the database is reported and skipped.
             If DBversion <> "" And DBversion <> "5" And DBversion <> "6" Then
-                MsgBox(ADmbpath & " is not a valid ADM database", MsgBoxStyle.Critical)
+                MsgBox(AdmDbPath & " is not a valid ADM database", MsgBoxStyle.Critical)
                 Continue For 'to the next database
             End If
 
@@ -87,12 +85,12 @@ Partial Module Globals
 
 
                     v3DB_Command.CommandText = "SELECT * FROM ToolingRegistrySnapshot ORDER BY [SID]"
-                    RTT = v3DB_Command.ExecuteReader
-                    If RTT.HasRows Then
+                    Reader = v3DB_Command.ExecuteReader
+                    If Reader.HasRows Then
 
-                        Dim DB3fields(RTT.FieldCount - 1) As Object
-                        Do While RTT.Read
-                            RTT.GetValues(DB3fields)
+                        Dim DB3fields(Reader.FieldCount - 1) As Object
+                        Do While Reader.Read
+                            Reader.GetValues(DB3fields)
 
                             ' On a new SID the finished record is added and a fresh one is started
                             ' with the cell, path and version of this database.
@@ -100,7 +98,7 @@ Partial Module Globals
                                 If Not IsNothing(DbSID) Then ADMList.Add(record)
                                 record = New SnapshotBody
                                 record.CellName = CellName
-                                record.DBLink = ExtractedPath(ADmbpath)
+                                record.DBLink = ExtractedPath(AdmDbPath)
                                 record.DBVersion = DBversion
                                 ' All nine component slots are created first so the indexed
                                 ' assignments below never meet Nothing. Slots with no row keep
@@ -175,7 +173,7 @@ Partial Module Globals
 
                         End If
                     End If
-                    RTT.Close()
+                    Reader.Close()
                 Catch ex As Exception
                 End Try
 
@@ -184,9 +182,6 @@ Partial Module Globals
 
             Dim ADMrecord As String = Nothing
             If DBversion = "6" Then
-                Dim v4DB_Command As New OleDbCommand
-                v4DB_Command.CommandType = CommandType.Text
-                v4DB_Command.Connection = connection
                 connection.Open()
                 'retrieve routine
                 Try
@@ -199,9 +194,9 @@ Partial Module Globals
                         ' ExecuteScalar returns the first column of the first row, or Nothing when
                         ' the table is empty. In that case ADMrecord stays Nothing and the reader
                         ' below is skipped for this database.
-                        Dim checkME As Object = command.ExecuteScalar()
-                        If checkME IsNot DBNull.Value Then
-                            ADMrecord = checkME
+                        Dim FirstValue As Object = command.ExecuteScalar()
+                        If FirstValue IsNot DBNull.Value Then
+                            ADMrecord = FirstValue
                         Else
                             ADMrecord = ""
                         End If
@@ -209,19 +204,19 @@ Partial Module Globals
                         'end of table reached i.e. no records
                     End Try
                     If ADMrecord IsNot Nothing Then 'there is a record
-                        RTT = command.ExecuteReader
+                        Reader = command.ExecuteReader
                         Try
-                            If RTT.HasRows Then
+                            If Reader.HasRows Then
 
-                                Dim DB4fields(RTT.FieldCount - 1) As Object
-                                Do While RTT.Read
-                                    RTT.GetValues(DB4fields)
+                                Dim DB4fields(Reader.FieldCount - 1) As Object
+                                Do While Reader.Read
+                                    Reader.GetValues(DB4fields)
 
                                     ' The new layout has one row per tool, so each row becomes its
                                     ' own record.
                                     record = New SnapshotBody
                                     If CellName IsNot DBNull.Value Then record.CellName = CellName
-                                    If ExtractedPath(ADmbpath) IsNot DBNull.Value Then record.DBLink = ExtractedPath(ADmbpath)
+                                    If ExtractedPath(AdmDbPath) IsNot DBNull.Value Then record.DBLink = ExtractedPath(AdmDbPath)
                                     If DBversion IsNot DBNull.Value Then record.DBVersion = DBversion
                                     For j As Integer = 0 To 8
                                         record.component(j) = New SnapshotBody.Perishable
@@ -266,11 +261,11 @@ Partial Module Globals
                                     If DB4fields(87) IsNot DBNull.Value Then record.EarlyWarningDays = DB4fields(87)
                                     If DB4fields(88) IsNot DBNull.Value Then record.IPAddress = DB4fields(88)
                                     Try
-                                        Dim something As Object = DB4fields(89)
-                                        If something IsNot DBNull.Value Then
+                                        Dim ADMResultValue As Object = DB4fields(89)
+                                        If ADMResultValue IsNot DBNull.Value Then
                                             ' A null ADMResult is stored as "-1". A present value
                                             ' is converted to an integer and kept as text.
-                                            ADMrecord = CInt(something)
+                                            ADMrecord = CInt(ADMResultValue)
                                         Else
                                             ADMrecord = "-1" 'indicates database error or too many pending tooling movements
                                         End If
@@ -315,7 +310,7 @@ Partial Module Globals
                         Catch ex As Exception
 
                         End Try
-                        RTT.Close()
+                        Reader.Close()
                     End If
                 Catch ex As Exception
                     'Error/no records
@@ -327,11 +322,10 @@ Partial Module Globals
         Next
         'remove duplicates from ADM list
         'Compile list of ADMs after duplicates are removed
-        Last_S = New ADMcomparerbySIDthenTime_S
         ' The loop below keeps only the first record of each run of equal SIDstring values. It
         ' relies on this sort placing equal SIDs next to each other, and the record kept is
         ' whichever one the comparer puts first.
-        ADMList.Sort(Last_S)
+        ADMList.Sort(New ADMcomparerbySIDthenTime_S)
         Dim lastADM As SnapshotBody = Nothing
         For Each ADM In ADMList
             ' Records whose MasterID or SIDstring is empty, a single space or "<undefined>" are
