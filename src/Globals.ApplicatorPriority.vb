@@ -4,12 +4,12 @@ Imports System.Data.OleDb
 Partial Module Globals
 #Region "Priority Report"
     'Proc to evaluate many value for Priority Report based on Current Journal Data
-    Public Sub PriorityOrderingAppLevel(ByRef FJD As List(Of Globals.JournalBody), ByRef CutOffNo As String, ByRef HighlightNo As String, _
+    Public Sub PriorityOrderingAppLevel(ByRef JournalRows As List(Of Globals.JournalBody), ByRef CutOffNo As String, ByRef HighlightNo As String, _
                                         ByRef IgnoreUsesBelow As String, ByRef ReportType As Globals.ReportType)
-        Dim Tempvar As Long = 0 'Temp counter store num of record
+        Dim RowIndex As Long = 0 'index of the grid row being added
         Dim EarlyWarningCycleLimit As Long 'limit of cycles remaining that is considered Early Warning
         Dim EarlyWarningDayLimit As Long 'limit of days remaining that is considered Early Warning
-        Dim TempHarvestDataFin1 As Boolean = False 'did data pass to datagridview or not
+        Dim PassedToGrid As Boolean = False 'did data pass to datagridview or not
         Dim NumOfRowOnPriorityReportViewer As Integer = 0
         ' CurrentADMUsageList is new on each call. The shared lists cleared here keep their
         ' contents between reports otherwise.
@@ -17,10 +17,9 @@ Partial Module Globals
         Dim CurrentADMUsageList As New List(Of Globals.PriorityBody)
         tempHarvestDataOfBothBody.Clear()
         tempADMListFromJournal.Clear()
-        CurrentADMUsageList.Clear()
 
         'Fill tempADMListFromJournal with the Journal Data records inside the cut off days
-        For Each JournalRecord In FJD
+        For Each JournalRecord In JournalRows
             ' CDbl throws InvalidCastException if CutOffNo is not numeric. Date.Today is midnight,
             ' and the strict < drops a record exactly on the boundary. Example: a today value of
             ' 45000 and CutOffNo "30" keep only records stamped after 44970.
@@ -35,8 +34,7 @@ Partial Module Globals
             Generate_tempHarvestDataOfBothBody(tempADMListFromJournal, ReportType)
 
             'Sort tempHarvestDataOfBothBody by ADM and Time
-            Dim NAC1 As New Globals.ADMcomparerbyMasterIDthenTime_B
-            tempHarvestDataOfBothBody.Sort(NAC1)
+            tempHarvestDataOfBothBody.Sort(New Globals.ADMcomparerbyMasterIDthenTime_B)
             ' This keeps the first record of each MasterID run and drops the rest. It relies on
             ' the comparer putting equal MasterIDs next to each other with the wanted record
             ' first. A changed sort order would silently keep a different record per tool.
@@ -411,7 +409,7 @@ Partial Module Globals
                 Next
             End If
 #End Region
-            Tempvar = 0
+            RowIndex = 0
 
             For ADMIndex As Integer = 0 To CurrentADMUsageList.Count - 1
 
@@ -465,7 +463,7 @@ Partial Module Globals
 
                 ' This is reset for every tool, so a row hidden as blank does not affect the next
                 ' tool.
-                TempHarvestDataFin1 = True
+                PassedToGrid = True
                 'everything passed, transfer data into the datagridview
                 If PriorityReportSettings.ShowBlankADMsCheckBox.Checked = False Then
                     ' Unless the user asks to see blank tools, a tool whose three cycle limits are
@@ -473,10 +471,10 @@ Partial Module Globals
                     If CurrentADMUsageList(ADMIndex).InspectionOKFor_app = Long.MaxValue And
                         CurrentADMUsageList(ADMIndex).ReplacementOKFor_app = Long.MaxValue And
                         CurrentADMUsageList(ADMIndex).RequalificationCyclesOKFor_app = Long.MaxValue Then
-                        TempHarvestDataFin1 = False
+                        PassedToGrid = False
                     End If
                 End If
-                If TempHarvestDataFin1 = True Then
+                If PassedToGrid = True Then
                     ' The argument order must match the grid's column order, because Rows.Add
                     ' fills cells by position.
                     PriorityReportViewer.PriorityReportDataGridView.Rows.Add(CurrentADMUsageList(ADMIndex).MasterID, CurrentADMUsageList(ADMIndex).CyclesRemaining, CurrentADMUsageList(ADMIndex).InspectionOKFor_app, CurrentADMUsageList(ADMIndex).ReplacementOKFor_app, CurrentADMUsageList(ADMIndex).RequalificationCyclesOKFor_app, EarlyWarningCycleLimit, CurrentADMUsageList(ADMIndex).DaysRemaining, CurrentADMUsageList(ADMIndex).AtDailyUsageRate, CurrentADMUsageList(ADMIndex).Mean,
@@ -487,8 +485,8 @@ Partial Module Globals
                                                                                      CurrentADMUsageList(ADMIndex).WMA,
                                                                                      CurrentADMUsageList(ADMIndex).EMA, CurrentADMUsageList(ADMIndex).InspeOKForDays, CurrentADMUsageList(ADMIndex).ReplOKForDays, CurrentADMUsageList(ADMIndex).RequalCyclesBasedOKForDays, CurrentADMUsageList(ADMIndex).RTS_Due, EarlyWarningDayLimit, CurrentADMUsageList(ADMIndex).Location_s, CurrentADMUsageList(ADMIndex).LastRecorded)
                     'SettingUp the ColorCoding
-                    PriorityReportViewer.PriorityReportDataGridView.Rows(Tempvar).DefaultCellStyle.BackColor = ColourTheLine(NumOfRowOnPriorityReportViewer)
-                    PriorityReportViewer.PriorityReportDataGridView.Rows(Tempvar).DefaultCellStyle.ForeColor = Color.Black
+                    PriorityReportViewer.PriorityReportDataGridView.Rows(RowIndex).DefaultCellStyle.BackColor = ColourTheLine(NumOfRowOnPriorityReportViewer)
+                    PriorityReportViewer.PriorityReportDataGridView.Rows(RowIndex).DefaultCellStyle.ForeColor = Color.Black
                     ' This counts only rows actually shown, so ColourTheLine sees consecutive
                     ' numbers even when blank tools are skipped.
                     NumOfRowOnPriorityReportViewer += 1
@@ -503,36 +501,36 @@ Partial Module Globals
                         If(CurrentADMUsageList(ADMIndex).RequalificationCyclesOKFor_app = Long.MaxValue OrElse CurrentADMUsageList(ADMIndex).RequalificationCyclesOKFor_app > 0, 0, 1) Or
                         If(CurrentADMUsageList(ADMIndex).CyclesRemaining <= 0, 1, 0) Or
                         If(CurrentADMUsageList(ADMIndex).DaysRemaining = Long.MinValue OrElse CurrentADMUsageList(ADMIndex).DaysRemaining > 0, 0, 1)) <> 0 Then
-                        PriorityReportViewer.PriorityReportDataGridView.Rows(Tempvar).DefaultCellStyle.ForeColor = Color.Red
+                        PriorityReportViewer.PriorityReportDataGridView.Rows(RowIndex).DefaultCellStyle.ForeColor = Color.Red
                     ElseIf (If(CurrentADMUsageList(ADMIndex).InspectionOKFor_app = Long.MaxValue OrElse CurrentADMUsageList(ADMIndex).InspectionOKFor_app > EarlyWarningCycleLimit, 0, 1) Or
                         If(CurrentADMUsageList(ADMIndex).ReplacementOKFor_app = Long.MaxValue OrElse CurrentADMUsageList(ADMIndex).ReplacementOKFor_app > EarlyWarningCycleLimit, 0, 1) Or
                         If(CurrentADMUsageList(ADMIndex).RequalificationCyclesOKFor_app = Long.MaxValue OrElse CurrentADMUsageList(ADMIndex).RequalificationCyclesOKFor_app > EarlyWarningCycleLimit, 0, 1) Or
                         If(CurrentADMUsageList(ADMIndex).CyclesRemaining > EarlyWarningCycleLimit OrElse CurrentADMUsageList(ADMIndex).CyclesRemaining <= 0, 0, 1) Or
                         If(CurrentADMUsageList(ADMIndex).DaysRemaining = Long.MinValue OrElse CurrentADMUsageList(ADMIndex).DaysRemaining > EarlyWarningDayLimit, 0, 1)) <> 0 Then
-                        PriorityReportViewer.PriorityReportDataGridView.Rows(Tempvar).DefaultCellStyle.ForeColor = Color.Orange
+                        PriorityReportViewer.PriorityReportDataGridView.Rows(RowIndex).DefaultCellStyle.ForeColor = Color.Orange
                     ElseIf CurrentADMUsageList(ADMIndex).ToOld Then
-                        PriorityReportViewer.PriorityReportDataGridView.Rows(Tempvar).DefaultCellStyle.ForeColor = Color.Brown
+                        PriorityReportViewer.PriorityReportDataGridView.Rows(RowIndex).DefaultCellStyle.ForeColor = Color.Brown
                     End If
-                    Tempvar += 1
+                    RowIndex += 1
                 End If
             Next
 
-            For Each BoxedValue As DataGridViewRow In PriorityReportViewer.PriorityReportDataGridView.Rows
-                For Each Colu As DataGridViewColumn In PriorityReportViewer.PriorityReportDataGridView.Columns
-                    If Colu.Name = "Cycles Remaining" Or Colu.Name = "Inspection OKFor (Cycles)" Or
-                       Colu.Name = "Replacement OKFor (Cycles)" Or Colu.Name = "Requalification OKFor (Cycles)" Or
-                       Colu.Name = "Days Remaining" Or Colu.Name = "At Daily Usage Rate" Or
-                       Colu.Name = "Inspection OKFor (Days)" Or Colu.Name = "Replacement OKFor (Days)" Or
-                       Colu.Name = "Requalification OKFor (Days)" Or Colu.Name = "Time Limited Requalification (Days)" Or
-                       Colu.Name = "Mean" Or Colu.Name = "HarmMean" Or Colu.Name = "Median" Or
-                       Colu.Name = "Min" Or Colu.Name = "Max" Or Colu.Name = "WMA" Or Colu.Name = "EMA" Then
+            For Each GridRow As DataGridViewRow In PriorityReportViewer.PriorityReportDataGridView.Rows
+                For Each GridColumn As DataGridViewColumn In PriorityReportViewer.PriorityReportDataGridView.Columns
+                    If GridColumn.Name = "Cycles Remaining" Or GridColumn.Name = "Inspection OKFor (Cycles)" Or
+                       GridColumn.Name = "Replacement OKFor (Cycles)" Or GridColumn.Name = "Requalification OKFor (Cycles)" Or
+                       GridColumn.Name = "Days Remaining" Or GridColumn.Name = "At Daily Usage Rate" Or
+                       GridColumn.Name = "Inspection OKFor (Days)" Or GridColumn.Name = "Replacement OKFor (Days)" Or
+                       GridColumn.Name = "Requalification OKFor (Days)" Or GridColumn.Name = "Time Limited Requalification (Days)" Or
+                       GridColumn.Name = "Mean" Or GridColumn.Name = "HarmMean" Or GridColumn.Name = "Median" Or
+                       GridColumn.Name = "Min" Or GridColumn.Name = "Max" Or GridColumn.Name = "WMA" Or GridColumn.Name = "EMA" Then
                         ' Long.MaxValue means no limit or no rate, and Long.MinValue means no
                         ' usage rate. These markers are shown as grey blank cells instead of huge
                         ' numbers. The names tested above must match the grid column names
                         ' exactly, or that column keeps the raw marker.
-                        If BoxedValue.Cells(Colu.Name).Value = Long.MaxValue Or BoxedValue.Cells(Colu.Name).Value = Long.MinValue Then
-                            BoxedValue.Cells(Colu.Name).Value = Nothing
-                            BoxedValue.Cells(Colu.Name).Style.BackColor = Color.LightGray
+                        If GridRow.Cells(GridColumn.Name).Value = Long.MaxValue Or GridRow.Cells(GridColumn.Name).Value = Long.MinValue Then
+                            GridRow.Cells(GridColumn.Name).Value = Nothing
+                            GridRow.Cells(GridColumn.Name).Style.BackColor = Color.LightGray
                         End If
                     End If
                 Next

@@ -5,22 +5,20 @@ Imports Microsoft.VisualBasic.FileIO
 Partial Module Globals
 
    ''' <summary>
-   ''' Builds the priority grid, or the grouped purchasing list, from the journal records in FJD.
+   ''' Builds the priority grid, or the grouped purchasing list, from the journal records in JournalRows.
    ''' CutOffNo and HighlightNo are day counts held as strings and converted implicitly when used in
    ''' arithmetic, so text that is not a number throws. With no record inside the cut-off window,
    ''' nothing is computed and only the settings are saved.
    ''' </summary>
-   Public Sub PriorityOrderingComponentLevel(ByRef FJD As List(Of JournalBody), _
+   Public Sub PriorityOrderingComponentLevel(ByRef JournalRows As List(Of JournalBody), _
                                    ByRef CutOffNo As String, ByRef HighlightNo As String, _
                                      ByRef IgnoreUsesBelow As String, ByRef ReportType As ReportType)
 
-      Dim EachTimeStamp As Long = 0
+      Dim RowIndex As Long = 0
       Dim ADMOKForOKForFound As Boolean = False
       Dim counter As Integer = 0
-      Dim ListComponent As String = ""
       Dim UsersEarlyWarningCycles As Long
       Dim UsersEarlyWarningDays As Long
-      Dim LastADM As String = ""
       Dim TmpADMPriorityList As New List(Of PriorityBody)
       Dim TMPlistOfComponentBody As New List(Of ComponentsBody)
 
@@ -29,8 +27,7 @@ Partial Module Globals
 
       tempHarvestDataOfBothBody.Clear()
       tempADMListFromJournal.Clear()
-      TmpADMPriorityList.Clear()
-      For Each item As JournalBody In FJD
+      For Each item As JournalBody In JournalRows
 
          ' Today is midnight of the current day. With CutOffNo "30", a record is kept only if its
          ' timestamp is strictly later than midnight 30 days ago. A record stamped exactly at that
@@ -79,10 +76,8 @@ Partial Module Globals
 
          Next
 
-         Dim msg As ADMcomparerbyComponentID_B
-         msg = New ADMcomparerbyComponentID_B
          ' This order becomes the row order of the grid and of the purchasing list.
-         TmpADMPriorityList.Sort(msg)
+         TmpADMPriorityList.Sort(New ADMcomparerbyComponentID_B)
 
          ' Grouped mode ignores the report type: cycles and days always come from replacement
          ' cycles alone.
@@ -567,10 +562,10 @@ Partial Module Globals
                Next
             End If
          End If
-         ' EachTimeStamp is the index of the next grid row to style. It starts at 0, so the
+         ' RowIndex is the index of the next grid row to style. It starts at 0, so the
          ' styling hits the rows just added only when the grid is empty on entry; this method does
          ' not clear it.
-         EachTimeStamp = 0
+         RowIndex = 0
          For Counter1 As Integer = 0 To TmpADMPriorityList.Count - 1
 
             If EarlyWarningCyclesFromUser = True Then
@@ -698,8 +693,8 @@ Partial Module Globals
 
                      ' The background comes from the running row count. The foreground is reset to
                      ' black before the urgency colour below may replace it.
-                     PriorityReportViewer.PriorityReportDataGridView.Rows(EachTimeStamp).DefaultCellStyle.BackColor = ColourTheLine(counter)
-                     PriorityReportViewer.PriorityReportDataGridView.Rows(EachTimeStamp).DefaultCellStyle.ForeColor = Color.Black
+                     PriorityReportViewer.PriorityReportDataGridView.Rows(RowIndex).DefaultCellStyle.BackColor = ColourTheLine(counter)
+                     PriorityReportViewer.PriorityReportDataGridView.Rows(RowIndex).DefaultCellStyle.ForeColor = Color.Black
                      ' The colour counter advances only when a row is actually added.
                      counter += 1
 
@@ -710,20 +705,20 @@ Partial Module Globals
                      Or (TmpADMPriorityList(Counter1).component_s(componentCounter).RequalificationOKFor_comp <> Long.MaxValue AndAlso TmpADMPriorityList(Counter1).component_s(componentCounter).RequalificationOKFor_comp <= 0) _
                      Or TmpADMPriorityList(Counter1).component_s(componentCounter).CyclesRemaining <= 0 _
                      Or (TmpADMPriorityList(Counter1).component_s(componentCounter).DaysRemaining <> Long.MinValue AndAlso TmpADMPriorityList(Counter1).component_s(componentCounter).DaysRemaining <= 0) Then
-                        PriorityReportViewer.PriorityReportDataGridView.Rows(EachTimeStamp).DefaultCellStyle.ForeColor = Color.Red
+                        PriorityReportViewer.PriorityReportDataGridView.Rows(RowIndex).DefaultCellStyle.ForeColor = Color.Red
                      ElseIf (TmpADMPriorityList(Counter1).component_s(componentCounter).InspectionOKFor_comp <> Long.MaxValue AndAlso TmpADMPriorityList(Counter1).component_s(componentCounter).InspectionOKFor_comp <= UsersEarlyWarningCycles) _
                      Or (TmpADMPriorityList(Counter1).component_s(componentCounter).ReplacementOKFor_comp <> Long.MaxValue AndAlso TmpADMPriorityList(Counter1).component_s(componentCounter).ReplacementOKFor_comp <= UsersEarlyWarningCycles) _
                      Or (TmpADMPriorityList(Counter1).component_s(componentCounter).RequalificationOKFor_comp <> Long.MaxValue AndAlso TmpADMPriorityList(Counter1).component_s(componentCounter).RequalificationOKFor_comp <= UsersEarlyWarningCycles) _
                      Or (TmpADMPriorityList(Counter1).component_s(componentCounter).CyclesRemaining <= UsersEarlyWarningCycles AndAlso TmpADMPriorityList(Counter1).component_s(componentCounter).CyclesRemaining > 0) _
                      Or (TmpADMPriorityList(Counter1).component_s(componentCounter).DaysRemaining <> Long.MinValue AndAlso TmpADMPriorityList(Counter1).component_s(componentCounter).DaysRemaining <= UsersEarlyWarningDays) Then
-                        PriorityReportViewer.PriorityReportDataGridView.Rows(EachTimeStamp).DefaultCellStyle.ForeColor = Color.Orange
+                        PriorityReportViewer.PriorityReportDataGridView.Rows(RowIndex).DefaultCellStyle.ForeColor = Color.Orange
                      ElseIf TmpADMPriorityList(Counter1).ToOld Then 'to print them in lower priority color
-                        PriorityReportViewer.PriorityReportDataGridView.Rows(EachTimeStamp).DefaultCellStyle.ForeColor = Color.Brown
+                        PriorityReportViewer.PriorityReportDataGridView.Rows(RowIndex).DefaultCellStyle.ForeColor = Color.Brown
                      End If
 
                      ' This must stay in step with Rows.Add so the next styling call targets the
                      ' row just added.
-                     EachTimeStamp += 1
+                     RowIndex += 1
                   End If
                End If
             Next

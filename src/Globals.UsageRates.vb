@@ -1,11 +1,9 @@
 Partial Module Globals
 
     Public Sub PurchasingPredictionReport(ByVal CompList As List(Of ComponentsBody))
-        Dim LengthOfCompList As Integer = 0
-        Dim temp As Long = 0
-        LengthOfCompList = CompList.Count
+        Dim RowIndex As Long = 0
         Dim k As Long
-        Dim TempComponent As New ComponentsBody
+        Dim PrevComponent As New ComponentsBody
         Dim TempList As New List(Of ComponentsBody)
         Dim ComparerByName As New ComparerbyComponentName
         ' Sorting by name puts equal names next to each other, so each run can be counted in one
@@ -26,31 +24,31 @@ Partial Module Globals
                 TempList.Add(item)
                 NumCounter = 1
             Else
-                If TempComponent.ComponentName = item.ComponentName Then
+                If PrevComponent.ComponentName = item.ComponentName Then
                     NumCounter = NumCounter + 1
                 Else
                     ' Runs named "" or " " are counted but never added.
-                    If TempComponent.ComponentName <> "" And TempComponent.ComponentName <> " " Then
+                    If PrevComponent.ComponentName <> "" And PrevComponent.ComponentName <> " " Then
                         If NumCounter = 0 Then
                             NumCounter = 1
                         End If
-                        TempComponent.UsageInstances = NumCounter
-                        TempList.Add(TempComponent)
+                        PrevComponent.UsageInstances = NumCounter
+                        TempList.Add(PrevComponent)
                     End If
                     NumCounter = 1
                 End If
             End If
-            TempComponent = item
+            PrevComponent = item
             ' The last run has no following name to close it, so it is added here on the final
             ' item.
             If CompList.Count = k Then
                 If CompList.Count <> 1 Then
-                    If TempComponent.ComponentName <> "" And TempComponent.ComponentName <> " " Then
+                    If PrevComponent.ComponentName <> "" And PrevComponent.ComponentName <> " " Then
                         If NumCounter = 0 Then
                             NumCounter = 1
                         End If
-                        TempComponent.UsageInstances = NumCounter
-                        TempList.Add(TempComponent)
+                        PrevComponent.UsageInstances = NumCounter
+                        TempList.Add(PrevComponent)
                     End If
                 End If
             End If
@@ -59,10 +57,10 @@ Partial Module Globals
         Dim i As Integer
         For i = 0 To TempList.Count - 1
             PriorityReportViewer.PriorityReportDataGridView.Rows.Add(TempList(i).ComponentName, 0, 0, 0, 0, 0, 0, 0, TempList(i).DailyUsageRate, TempList(i).Mean, TempList(i).HarmMean, TempList(i).Median, TempList(i).Min, TempList(i).Max, TempList(i).WMA, TempList(i).EMA, 0, 0, 0, 0, 0, 0, 0, TempList(i).UsageInstances, ReplacedComponentCalculation(HarvestDataFromAllSources_Journal(), TempList(i).ComponentName))
-            ' temp is the index of the row just added, and ColourTheLine sets its colour.
-            PriorityReportViewer.PriorityReportDataGridView.Rows(temp).DefaultCellStyle.BackColor = ColourTheLine(temp)
-            PriorityReportViewer.PriorityReportDataGridView.Rows(temp).DefaultCellStyle.ForeColor = Color.Black
-            temp = temp + 1
+            ' RowIndex is the index of the row just added, and ColourTheLine sets its colour.
+            PriorityReportViewer.PriorityReportDataGridView.Rows(RowIndex).DefaultCellStyle.BackColor = ColourTheLine(RowIndex)
+            PriorityReportViewer.PriorityReportDataGridView.Rows(RowIndex).DefaultCellStyle.ForeColor = Color.Black
+            RowIndex = RowIndex + 1
         Next
 
     End Sub
@@ -100,17 +98,16 @@ Partial Module Globals
 
     Public Sub FindDailyUsageRateForEachADM(ByRef DataOfBothBody As List(Of PriorityBody), ByRef RType As ReportType)
 
-        Dim m, DifferenceCount, DifferenceTime, DailyUsageRate, temp As Long
-        Dim temp2 As Long
-        Dim ArthMean As Long
-        Dim ADZ As Long
+        Dim m, DifferenceCount, DifferenceTime, DailyUsageRate As Long
+        Dim TotalCycles As Long
+        Dim TotalDays As Long
         Dim DailyCount As Long = 0
         DifferenceCount = 0
         DifferenceTime = 0
 
         Dim DailyUsageRateTemp As New List(Of Long)
 
-        Dim Median As Long = Long.MaxValue
+        Dim MinRate As Long = Long.MaxValue
         Dim Max As Long = 0
         Dim ComponentPosition As Integer = -1
 
@@ -179,18 +176,16 @@ Partial Module Globals
                                 ' Intervals under the cycles cutoff are dropped from every
                                 ' statistic, not just from the mean.
                                 If (DailyUsageRate >= CutOffCyclesVal) Then
-                                    ArthMean += DifferenceCount
-                                    ADZ += DifferenceTime
-                                    temp2 = ADM.TimeStamp.ToOADate
-                                    temp = ADM.Count
+                                    TotalCycles += DifferenceCount
+                                    TotalDays += DifferenceTime
                                     DailyUsageRateTemp.Add(DailyUsageRate)
                                     DailyCount = DailyUsageRateTemp.Count
 
-                                    ' Despite its name, Median holds the smallest accepted rate of
-                                    ' at least 1 in this group. It is written to Min below, while
-                                    ' the Median property comes from a list position.
-                                    If (DailyUsageRate < Median And DailyUsageRate >= 1) Then
-                                        Median = DailyUsageRate
+                                    ' MinRate holds the smallest accepted rate of at least 1 in
+                                    ' this group. It is written to Min below, while the Median
+                                    ' property comes from a list position.
+                                    If (DailyUsageRate < MinRate And DailyUsageRate >= 1) Then
+                                        MinRate = DailyUsageRate
                                     End If
 
                                     If (DailyUsageRate > Max) Then
@@ -228,12 +223,12 @@ Partial Module Globals
 
                             If (DailyCount > 0) Then
 
-                                If (ArthMean > 0 And ADZ > 0) Then ' as well if the daily count is higher than 0
+                                If (TotalCycles > 0 And TotalDays > 0) Then ' as well if the daily count is higher than 0
                                     ' The mean is total cycles over total days, not the average of
                                     ' the interval rates. For example, 300 cycles in 10 days plus
                                     ' 100 in 1 day gives 400 / 11, rounded to 36, while the two
                                     ' rates are 30 and 100.
-                                    DataOfBothBody(ComponentPosition).Mean = Math.Round(ArthMean / ADZ)
+                                    DataOfBothBody(ComponentPosition).Mean = Math.Round(TotalCycles / TotalDays)
                                 Else
                                     DataOfBothBody(ComponentPosition).Mean = Long.MinValue
                                 End If
@@ -333,13 +328,13 @@ Partial Module Globals
                                     Max = Long.MinValue
                                 End If
 
-                                If (Median < 1) Then
-                                    Median = Long.MinValue
+                                If (MinRate < 1) Then
+                                    MinRate = Long.MinValue
                                 End If
 
 
                                 DataOfBothBody(ComponentPosition).Max = Max
-                                DataOfBothBody(ComponentPosition).Min = Median
+                                DataOfBothBody(ComponentPosition).Min = MinRate
 
                             Else
                                 DataOfBothBody(ComponentPosition).Mean = Long.MinValue
@@ -383,11 +378,11 @@ Partial Module Globals
 
                         End If
 
-                        ' All per-group accumulators are reset here. Median goes back to
+                        ' All per-group accumulators are reset here. MinRate goes back to
                         ' Long.MaxValue and Max to 0 because they are a running minimum and
                         ' maximum.
-                        ArthMean = 0
-                        ADZ = 0
+                        TotalCycles = 0
+                        TotalDays = 0
                         DailyCount = 0
                         ComponentPosition = -1
                         DailyUsageRateTemp.Clear()
@@ -397,7 +392,7 @@ Partial Module Globals
                         WMA_2 = 0
                         EMA_2 = 0
                         eDivider = 0
-                        Median = Long.MaxValue
+                        MinRate = Long.MaxValue
                         Max = 0
                     End If
                 End If
@@ -408,7 +403,7 @@ Partial Module Globals
 
     End Sub
 
-    Public Sub Generate_tempHarvestDataOfBothBody(ByRef tempADMListFromJournal As List(Of JournalBody), ByRef ReportType As ReportType)
+    Public Sub Generate_tempHarvestDataOfBothBody(ByRef JournalList As List(Of JournalBody), ByRef ReportType As ReportType)
         'this subroutine will add all matching entries from the tempADMListFromSnapshot into the tempHarvestDataOfBothBody list
         Dim tempADM As New PriorityBody
         Dim ADMcomparerbyMasterID_S As New ADMcomparerbyMasterID_S
@@ -417,31 +412,31 @@ Partial Module Globals
 
         Dim ADMcomparerbyMasterID_J As New ADMcomparerbyMasterID_J
 
-        ' The parameter hides the module-level list of the same name, and the list passed in is
-        ' sorted in place. Sorting sets the output order only; matching does not depend on it.
-        tempADMListFromJournal.Sort(ADMcomparerbyMasterID_J)
+        ' The list passed in is sorted in place. Sorting sets the output order only; matching
+        ' does not depend on it.
+        JournalList.Sort(ADMcomparerbyMasterID_J)
 
-        Dim ADM1ToCompareToPriority As String
-        Dim ADM2ToCompareToPriority As String
+        Dim SnapshotKey As String
+        Dim JournalKey As String
 
 
         ' Every snapshot is paired with every journal entry sharing its key, so a snapshot with n
         ' matching journal entries yields n PriorityBody entries.
         For Each Snap As SnapshotBody In tempADMListFromSnapshot
 
-            For Each Journal As JournalBody In tempADMListFromJournal
+            For Each Journal As JournalBody In JournalList
 
                 ' The key is SIDstring when LastMasterIDChange is set, otherwise MasterID.
                 If (ReportType.NoDR.CalculationRate.LastMasterIDChange = True) Then
-                    ADM1ToCompareToPriority = Snap.SIDstring
-                    ADM2ToCompareToPriority = Journal.SIDstring
+                    SnapshotKey = Snap.SIDstring
+                    JournalKey = Journal.SIDstring
                 Else
-                    ADM1ToCompareToPriority = Snap.MasterID
-                    ADM2ToCompareToPriority = Journal.MasterID
+                    SnapshotKey = Snap.MasterID
+                    JournalKey = Journal.MasterID
                 End If
 
 
-                If (ADM1ToCompareToPriority = ADM2ToCompareToPriority) Then
+                If (SnapshotKey = JournalKey) Then
                     tempADM = New PriorityBody
                     ' The entry keeps the later of the two timestamps, and the snapshot time is
                     ' also kept in TimeStamp_S and LastRecorded.
@@ -490,13 +485,11 @@ Partial Module Globals
                                 tempADM.InspectionOKFor_app = Snap.component(i).InspectionOKFor
                                 tempADM.InspectionMark_app = Snap.component(i).InspectionMark
                                 tempADM.InspectionInterval_app = Snap.component(i).InspectionInterval
-                                tempADM.InspectionOKFor_app = Snap.component(i).InspectionOKFor
                             End If
 
                             tempADM.component_s(i).InspectionOKFor_comp = Snap.component(i).InspectionOKFor
                             tempADM.component_s(i).InspectionMark_comp = Snap.component(i).InspectionMark
                             tempADM.component_s(i).InspectionInterval_comp = Snap.component(i).InspectionInterval
-                            tempADM.component_s(i).InspectionOKFor_comp = Snap.component(i).InspectionOKFor
 
                         End If
 
@@ -527,13 +520,11 @@ Partial Module Globals
                                 tempADM.ReplacementOKFor_app = Snap.component(i).ReplacementOKFor
                                 tempADM.ReplacementMark_app = Snap.component(i).ReplacementMark
                                 tempADM.ReplacementInterval_app = Snap.component(i).ReplacementInterval
-                                tempADM.ReplacementOKFor_app = Snap.component(i).ReplacementOKFor
                             End If
 
                             tempADM.component_s(i).ReplacementOKFor_comp = Snap.component(i).ReplacementOKFor
                             tempADM.component_s(i).ReplacementMark_comp = Snap.component(i).ReplacementMark
                             tempADM.component_s(i).ReplacementInterval_comp = Snap.component(i).ReplacementInterval
-                            tempADM.component_s(i).ReplacementOKFor_comp = Snap.component(i).ReplacementOKFor
                         End If
                         If (Snap.MasterCount > 0) Then
 
@@ -557,9 +548,6 @@ Partial Module Globals
                         If Snap.RequalificationOKFor > 0 Then
 
                             tempADM.RequalificationCyclesOKFor_app = Snap.RequalificationOKFor
-                            tempADM.RequalificationCyclesOKFor_app = Snap.RequalificationOKFor
-
-                            tempADM.component_s(i).RequalificationOKFor_comp = Snap.RequalificationOKFor
 
                             tempADM.component_s(i).RequalificationOKFor_comp = Snap.RequalificationOKFor
 
