@@ -92,9 +92,7 @@ Public Class DataSourceDialog
         ' instead.
         If SourcePaths.Count <> 0 Then
 
-            Dim ADMChecked As Object = MainForm.ADMasterIDToolStripMenuItem
-
-            MainForm.GenerateReportOtherThanPriority(ADMChecked)
+            MainForm.GenerateReportOtherThanPriority(MainForm.ADMasterIDToolStripMenuItem)
             MainForm.ADMListLabel.Text = MainForm.TranslateInfoText("ADMs List ordered by Master ID")
             MainForm.ADMasterIDToolStripMenuItem.Image = My.Resources.tickboxclear
 
@@ -134,11 +132,11 @@ Public Class DataSourceDialog
     End Sub
 
     Private Sub DataSourceDialog_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
-        MainForm.TranslateControlText(CType(Me, Control))
-        MainForm.TranslateControlText(CType(RemoveBtn, Control))
-        MainForm.TranslateControlText(CType(AddBtn, Control))
-        MainForm.TranslateControlText(CType(OK_Button, Control))
-        MainForm.TranslateControlText(CType(Cancel_Button, Control))
+        MainForm.TranslateControlText(Me)
+        MainForm.TranslateControlText(RemoveBtn)
+        MainForm.TranslateControlText(AddBtn)
+        MainForm.TranslateControlText(OK_Button)
+        MainForm.TranslateControlText(Cancel_Button)
         LimitDBConnections()
     End Sub
 

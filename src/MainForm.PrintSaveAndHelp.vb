@@ -8,7 +8,6 @@ Partial Public Class MainForm
         If e.HasMorePages Then
             mRow = 32 * mPage + 1
         End If
-        Dim mintCount As Integer = OtherReportDataGridView.Rows.Count
         Dim sf As New StringFormat(StringFormatFlags.LineLimit Or StringFormatFlags.NoClip)
         Dim y As Single = e.MarginBounds.Top
         Dim rect As RectangleF
@@ -52,7 +51,6 @@ Partial Public Class MainForm
             y += rowHeight
             mRow += 1
             If ((y + rowHeight + 30) > e.MarginBounds.Bottom) Then
-                y = y
                 Dim pagextd As RectangleF = New RectangleF(10, y, 800, 30)
                 e.Graphics.DrawString(TranslateInfoText("Page") + " " + CStr(mPage + 1) + " " + TranslateInfoText("of") + " " + CStr(NumberOfPages), dgv.Font, Brushes.Black, pagextd, sf)
                 e.HasMorePages = True
@@ -63,7 +61,6 @@ Partial Public Class MainForm
         'End of a page
         ' One more page carries the closing details when they do not fit under the rows.
         If y + 180 > e.MarginBounds.Bottom Then
-            y = y
             Dim pagextd As RectangleF = New RectangleF(10, y, 800, 30)
             e.Graphics.DrawString(TranslateInfoText("Page") + " " + CStr(mPage + 1) + " " + TranslateInfoText("of") + " " + CStr(NumberOfPages), dgv.Font, Brushes.Black, pagextd, sf)
             e.HasMorePages = True
@@ -149,7 +146,6 @@ Partial Public Class MainForm
                 lvwColumnHeader.Add(OtherReportDataGridView.Columns(ColumnsNum).Name)
             Next
             PriorityReportViewer.ColumnAssociation(lvwColumnHeader, OtherReportDataGridView.Columns.Count, myColor)
-            Dim firstLine As Boolean = True
             Dim rowCount = 0
             Dim cellCount = 0
             With OtherReportDataGridView
@@ -263,13 +259,10 @@ Partial Public Class MainForm
             Else
                 Dim NoImgPath As String
                 NoImgPath = My.Application.Info.DirectoryPath & IO.Path.DirectorySeparatorChar & "default_location.jpg"
-                Dim theFiletoExists As Boolean
-                theFiletoExists = My.Computer.FileSystem.FileExists(NoImgPath)
-                If theFiletoExists = True Then
+                If My.Computer.FileSystem.FileExists(NoImgPath) Then
                     LogoPictureBox.ImageLocation = NoImgPath
                 Else
-                    Dim logodropfilepath As Boolean = My.Computer.FileSystem.FileExists(logodropfile)
-                    If logodropfilepath = True Then
+                    If My.Computer.FileSystem.FileExists(logodropfile) Then
                         LogoPictureBox.ImageLocation = logodropfile
                     Else
                         LogoPictureBox.Image = LogoPictureBox.ErrorImage
@@ -283,7 +276,6 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub LocationFolderSetupToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LocationPicturesFolderToolStripMenuItem.Click
-        LocationVisualizationFolderBrowserDialog.ShowNewFolderButton = True
         LocationVisualizationFolderBrowserDialog.RootFolder = Environment.SpecialFolder.Desktop
         LocationVisualizationFolderBrowserDialog.SelectedPath = LocationVisualizationPath
         LocationVisualizationFolderBrowserDialog.Description = TranslateInfoText("Navigate to the 'Location Pictures' folder")

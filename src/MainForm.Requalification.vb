@@ -9,7 +9,6 @@ Partial Public Class MainForm
     'Subroutine to receive text data from external programs such as the Universal Reader/Writer software that writes a requalification journal entry
     Function HarvestDataFromRequalJournal()
         Dim SourceColumnNumber As Integer
-        Dim CellNameCorrespondingToSource As String = Nothing
         Dim RequalRow As Globals.RequalBody = New Globals.RequalBody
 
         'This is new and being tested due to the problem of double tooling in requalifications table
@@ -332,9 +331,7 @@ Partial Public Class MainForm
     End Function
     Sub DisplayRequalificationData()
         Dim ChangeRowColourFlag As Integer = 0
-        Dim ADM_QueryArrayList As New List(Of Globals.RequalBody)
-        Dim AnonymousADM_details As Globals.RequalBody
-        Dim ADMs_comparers As Globals.ADMcomparerbyTimeStamp_R
+        Dim SelectedADM As Globals.RequalBody
 
         ' ADMSelected guards against re-entry while the grid is filled. It is set back to False
         ' only inside the selected-item branch, so a call with nothing selected leaves it True and
@@ -350,10 +347,10 @@ Partial Public Class MainForm
                 ' The list box index is used directly as an index into
                 ' RequalificationADMListFromJournal, so both must hold the same devices in the
                 ' same order.
-                AnonymousADM_details = Globals.RequalificationADMListFromJournal(ADMsViewListBox.SelectedIndex)
+                SelectedADM = Globals.RequalificationADMListFromJournal(ADMsViewListBox.SelectedIndex)
 
                 'Clear Service tab info
-                MasterIDTextBox.Text = AnonymousADM_details.MasterID
+                MasterIDTextBox.Text = SelectedADM.MasterID
                 MasterCountTextBox.Text = ""
                 LastLocationTextBox.Text = ""
                 ReportCellNameTextBox.Text = ""
@@ -405,7 +402,7 @@ Partial Public Class MainForm
                         ' Every record is cleared first so marks from a previously selected device
                         ' do not linger; only records of the selected device are evaluated again.
                         tooling_record.ToOld = False
-                        If tooling_record.SIDstring = AnonymousADM_details.SIDstring Then
+                        If tooling_record.SIDstring = SelectedADM.SIDstring Then
                             If IsNumeric(HistoryReportSettings.HighlightDataOlderThanTextBox.Text) Then
                                 ' A number in the settings dialog overwrites the stored limit, and
                                 ' the Save at the end keeps it for later sessions.
@@ -425,10 +422,10 @@ Partial Public Class MainForm
 
                     If ADMsViewListBox.SelectedIndex > -1 Then
                         'Load data into selected ADM history
-                        If AnonymousADM_details IsNot Nothing Then
+                        If SelectedADM IsNot Nothing Then
 
                             For Each RequalificationRow As Globals.RequalBody In RequalificationJournalData
-                                If RequalificationRow.SIDstring = AnonymousADM_details.SIDstring Then
+                                If RequalificationRow.SIDstring = SelectedADM.SIDstring Then
                                     SelectedADMRequalHistory.Add(RequalificationRow)
                                 End If
                             Next
@@ -438,10 +435,9 @@ Partial Public Class MainForm
                         MsgBox(TranslateInfoText("Select the report type"))
                     End If
 
-                    ADMs_comparers = New Globals.ADMcomparerbyTimeStamp_R
                     ' Grid row j is filled from SelectedADMRequalHistory(j), and RowEnter uses the
                     ' row index to find the record again, so the grid must keep this order.
-                    SelectedADMRequalHistory.Sort(ADMs_comparers)
+                    SelectedADMRequalHistory.Sort(New Globals.ADMcomparerbyTimeStamp_R)
                     'Report History of all requal data for selected adm
                     For j = 0 To SelectedADMRequalHistory.Count - 1
                         'Populate the report grid using each row of requalinformation from this ADM
@@ -460,12 +456,12 @@ Partial Public Class MainForm
 
                     'Assign reference element type picture...
                     'using reference ADM name
-                    If AnonymousADM_details.SIDstring.EndsWith("06") Then
+                    If SelectedADM.SIDstring.EndsWith("06") Then
                         ' The picture is chosen by SID suffix; a SID ending in neither "06" nor
                         ' "1D" leaves the previous picture in place.
                         ElementPictureBox.Image = My.Resources.eTag_Image
                     End If
-                    If AnonymousADM_details.SIDstring.EndsWith("1D") Then
+                    If SelectedADM.SIDstring.EndsWith("1D") Then
                         ElementPictureBox.Image = My.Resources.ADM_Image
                     End If
 

@@ -70,7 +70,6 @@ Public Class PriorityReportSettings
     ''' </summary>
     Function GetReportType()
         Dim GetTypeOfReport As New Globals.ReportType
-        GetTypeOfReport = New Globals.ReportType
         ' Only a number is taken as the day count; any other text, such as a blank, counts as blank.
         If IsNumeric(HighlightDaysBox.Text) Then
             GetTypeOfReport.HighlightDataOlderThanDays = HighlightDaysBox.Text

@@ -31,8 +31,7 @@ Public Class PriorityReportViewer
         MainForm.Visible = True
         PriorityRep = False
         Me.Visible = False
-        Dim ChckChck As Object = MainForm.ADMasterIDToolStripMenuItem
-        MainForm.GenerateReportOtherThanPriority(ChckChck)
+        MainForm.GenerateReportOtherThanPriority(MainForm.ADMasterIDToolStripMenuItem)
 
     End Sub
 
@@ -43,8 +42,7 @@ Public Class PriorityReportViewer
         MainForm.Visible = True
         PriorityRep = False
         Me.Visible = False
-        Dim ChckChck As Object = MainForm.ADMasterIDToolStripMenuItem
-        MainForm.GenerateReportOtherThanPriority(ChckChck)
+        MainForm.GenerateReportOtherThanPriority(MainForm.ADMasterIDToolStripMenuItem)
 
     End Sub
 
@@ -221,7 +219,6 @@ AllDone:
                 HeaderValue.Add(PriorityReportDataGridView.Columns(x).Name)
             Next x
             ColumnAssociation(HeaderValue, PriorityReportDataGridView.Columns.Count, TextColor)
-            Dim IsFirstRun As Boolean = True
             Dim I As Integer = 0
             Dim J As Integer = 0
             With (PriorityReportDataGridView)
@@ -324,7 +321,6 @@ AllDone:
         If Size = 1 Then
             RTFString &= Header & RTFTableString(Value(0), DefaultColumnWidth) & Footer
         End If
-        Header = "\cf0"
         Return RTFString
     End Function
     Private Sub PrintToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintToolStripMenuItem.Click
@@ -381,8 +377,6 @@ AllDone:
         Dim StringFormat As New StringFormat(StringFormatFlags.LineLimit Or StringFormatFlags.NoClip)
         Dim Overflow As Boolean
         Dim sngTop As Single = e.MarginBounds.Top
-        Dim iTotalWidth As Integer
-        iTotalWidth = PriorityReportDataGridView.Rows.Count
         Dim pageGridView As DataGridView = PriorityReportDataGridView
         With StringFormat
             .LineAlignment = StringAlignment.Center
@@ -461,7 +455,7 @@ AllDone:
             mRow += 1
             ' Breaks the page when one more row of the same height plus a 30-unit footer band
             ' would pass the bottom margin. Units are hundredths of an inch.
-            Dim bottom As Single = CSng(sngTop + MaxCellHeight + 30)
+            Dim bottom As Single = sngTop + MaxCellHeight + 30
             If bottom > e.MarginBounds.Bottom Then
                 Dim bottomcenter As Single
                 bottomcenter = sngTop
