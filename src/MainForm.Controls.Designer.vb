@@ -1,5 +1,4 @@
 Partial Class MainForm
-    Inherits System.Windows.Forms.Form
 
     Friend WithEvents LocationVisualizationFolderBrowserDialog As System.Windows.Forms.FolderBrowserDialog
     Friend WithEvents FTOToolTip As System.Windows.Forms.ToolTip

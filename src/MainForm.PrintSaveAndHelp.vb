@@ -1,7 +1,6 @@
 Imports System.Drawing.Printing
 
 Partial Public Class MainForm
-    Inherits System.Windows.Forms.Form
 
     Private Sub OtherReportPrintDocument_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles OtherReportPrintDocument.PrintPage
         Dim mbolPrintHeader As Boolean = True

@@ -4,7 +4,6 @@ Imports System.IO.Ports
 Imports System.Media
 
 Partial Public Class MainForm
-    Inherits System.Windows.Forms.Form
 
     'Subroutine to receive text data from external programs such as the Universal Reader/Writer software that writes a requalification journal entry
     Function HarvestDataFromRequalJournal()
