@@ -2,8 +2,6 @@ Option Strict On
 
 Option Explicit On
 
-Imports System.Data.SqlClient
-Imports System.Runtime.InteropServices
 Partial Module Globals
 
 #Region "Classes, constructors and properties"

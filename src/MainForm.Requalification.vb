@@ -1,7 +1,5 @@
 Imports System.Drawing.Printing
 Imports System.IO
-Imports System.IO.Ports
-Imports System.Media
 
 Partial Public Class MainForm
 
