@@ -1,7 +1,6 @@
 Imports System.Data.OleDb
 Partial Module Globals
 
-
     ''' <summary>
     ''' Rebuilds FactoryADMListFromSnapshot from every path in SourcePathsOnLocalHD. The list is
     ''' rebuilt from scratch on each call, then ordered for the report. InconsistentTimestamp ends
