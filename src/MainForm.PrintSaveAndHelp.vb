@@ -253,7 +253,12 @@ Partial Public Class MainForm
                 End If
             Next fileExt
             If imageExists = True Then
-                LogoPictureBox.ImageLocation = sValue
+                Try
+                    LogoPictureBox.ImageLocation = sValue
+                Catch ex As Exception
+                    ' The load waits for the picture, so a file that can't be decoded throws here.
+                    LogoPictureBox.Image = LogoPictureBox.ErrorImage
+                End Try
                 PictureSourceLabel.Text = "Picture source: " & LocationVisualizationPath
             Else
                 Dim NoImgPath As String

@@ -353,10 +353,13 @@ AllDone:
     ''' closing footer (FooterHeight units) does not fit under the rows of the last page.
     ''' </summary>
     Public Shared Function PageTotal(ByVal grid As DataGridView, ByVal Bounds As Rectangle, ByVal FooterHeight As Integer) As Integer
-        Dim RowsPerPage As Integer = (Bounds.Height - 30) \ grid.RowTemplate.Height - 1
+        ' The height of a copy: under Mono, reading the template's own gives it a cell style that
+        ' every row added later shares, and one row's colours would become all of theirs.
+        Dim RowHeight As Integer = CType(grid.RowTemplate.Clone(), DataGridViewRow).Height
+        Dim RowsPerPage As Integer = (Bounds.Height - 30) \ RowHeight - 1
         Dim LastPageRows As Integer = grid.RowCount Mod RowsPerPage
         PageTotal = grid.RowCount \ RowsPerPage + 1
-        If LastPageRows > 0 And Bounds.Top + (LastPageRows + 1) * grid.RowTemplate.Height + FooterHeight > Bounds.Bottom Then PageTotal += 1
+        If LastPageRows > 0 And Bounds.Top + (LastPageRows + 1) * RowHeight + FooterHeight > Bounds.Bottom Then PageTotal += 1
     End Function
 
     ''' <summary>

@@ -223,6 +223,8 @@ Public Class JournalViewTests
                    ' 26 rows and the closing details fit on one page.
                    w.ADMsViewListBox.SelectedIndex = 1
                    Assert.Equal(26, grid.RowCount)
+                   ' Rows filled after a preview keep their own colours.
+                   Assert.Equal({Color.LemonChiffon, Color.LightBlue}, grid.Rows.Cast(Of DataGridViewRow).Take(2).Select(Function(r) r.DefaultCellStyle.BackColor))
                    Assert.Equal({"False 0"}, PreviewedPages(w.OtherReportPrintDocument, w))
                End Sub)
     End Sub

@@ -141,8 +141,11 @@ Public Class MainWindowTests
         Using picture As New Bitmap(8, 8)
             picture.Save(Path.Combine(pictures, "Line 7.jpg"), Imaging.ImageFormat.Jpeg)
         End Using
+        File.WriteAllBytes(Path.Combine(pictures, "Line 3.jpg"), {})
         Dim db = New AdmDatabase("pictures.data", "Cell P", "6").Tool("S-1", "M-1", "Line 3", 1).Tool("S-2", "M-2", "Line 7", 2)
         WithMainWindow(pictures & Path.DirectorySeparatorChar, {db}, Sub(w)
+                                                 ' The first ADM's picture can't be decoded: the box shows its error image.
+                                                 Assert.Same(w.LogoPictureBox.ErrorImage, w.LogoPictureBox.Image)
                                                  ' A mouse click raises SelectedIndexChanged and Click, one after the other.
                                                  w.ADMsViewListBox.SelectedIndex = 1
                                                  Click(w.ADMsViewListBox)
